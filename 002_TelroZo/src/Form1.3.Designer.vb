@@ -1,0 +1,57 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItemWebFolder As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxBriefNote As System.Windows.Forms.TextBox
+    Friend WithEvents btnHome As System.Windows.Forms.Button
+    Friend WithEvents btnBack As System.Windows.Forms.Button
+    Friend WithEvents btnForward As System.Windows.Forms.Button
+    Friend WithEvents lblNoPicture As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItemImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents ToolStripMenuItemPrivacyRules As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStripSiblings As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Column39 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column40 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column41 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column42 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column43 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column46 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnStop As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuNewCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItemExportGedcom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblHowMany As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxHide As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBoxFindID As System.Windows.Forms.TextBox
+    Friend WithEvents btnFindID As System.Windows.Forms.Button
+    Friend WithEvents NewCompleteCopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStripPicture As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnBuy As System.Windows.Forms.Button
+    Friend WithEvents TopmostToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckForMessagesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStripChildren As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MoveUpToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStripSource As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SourceRow As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column38 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents FileExtension As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column37 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LocalCaption As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LinkPersonSourceRow As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCountOthers As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TextBoxDataGridViewSourceRow As System.Windows.Forms.TextBox
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents lblNoImage As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripMenuItemToDoList As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,57 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBoxLastModified As TextBox
+    Friend WithEvents Label21 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents TextBoxUUID As TextBox
+    Friend WithEvents btnKinship As Button
+    Friend WithEvents ToolStripMenuItemBrowser As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemDateFormat As ToolStripMenuItem
+    Friend WithEvents btnIDmore As Button
+    Friend WithEvents btnIDless As Button
+    Friend WithEvents btnSimilarForenames As Button
+    Friend WithEvents btnSimilarBothnames As Button
+    Friend WithEvents btnSimilarSurnames As Button
+    Friend WithEvents ImportXYXchangeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ExportXYXchangeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents btnFindSource As Button
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents btnFindFamilies As Button
+    Friend WithEvents TextBoxFindFamilies As TextBox
+    Friend WithEvents TextBoxFindSource As TextBox
+    Friend WithEvents ToolStripMenuCheckConnections As ToolStripMenuItem
+    Friend WithEvents OnlineHelpToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OutputMainTablesAsCSVFilesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TabPage4 As TabPage
+    Friend WithEvents WebBrowser1 As WebBrowser
+    Friend WithEvents StartToolStripMenuItemStart As ToolStripMenuItem
+    Friend WithEvents DonateToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents btnEditUUID As Button
+    Friend WithEvents TabPage5 As TabPage
+    Friend WithEvents TabPage6 As TabPage
+    Friend WithEvents btnFindHelp As Button
+    Friend WithEvents TabPage7 As TabPage
+    Friend WithEvents TextBoxNamesGivenGroup As TextBox
+    Friend WithEvents ListBoxNamesGiven As ListBox
+    Friend WithEvents btnDelGiven As Button
+    Friend WithEvents Label13 As Label
+    Friend WithEvents btnAddGiven As Button
+    Friend WithEvents TextBoxAddGiven As TextBox
+    Friend WithEvents Label24 As Label
+    Friend WithEvents btnAddPlace As Button
+    Friend WithEvents TextBoxAddPlace As TextBox
+    Friend WithEvents Label29 As Label
+    Friend WithEvents btnDelPlace As Button
+    Friend WithEvents TextBoxNamesPlaceOBGroup As TextBox
+    Friend WithEvents ListBoxNamesPlaceOfBirth As ListBox
+    Friend WithEvents btnAddFamily As Button
+    Friend WithEvents TextBoxAddFamily As TextBox
+    Friend WithEvents Label25 As Label
+    Friend WithEvents btnDelFamily As Button
+    Friend WithEvents TextBoxNamesFamilyGroup As TextBox
+    Friend WithEvents ListBoxNamesFamily As ListBox
+    Friend WithEvents Label30 As Label
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Label34 As Label
+End Class
