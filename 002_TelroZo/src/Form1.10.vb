@@ -4,6 +4,7 @@ Imports Ionic
 Imports Ionic.Zip
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
+    Private strLink As String = ""
 
     Private Sub btnChangeFather_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChangeFather.Click
         Dim s As String

@@ -12,13 +12,6 @@ Partial Public Class Form1
     ''' Message shown by ToolStripMenuNew_Click when an unlicensed copy refuses to add another
     ''' family.
     ''' </summary>
-    Private Const sMAXFAMILIES = "You cannot add another family." & vbCrLf & _
-                                    vbCrLf & _
-                                    "The free version of XY Family Tree allows 2 families, each with a maximum of 50 people." & vbCrLf & _
-                                    vbCrLf & _
-                                    "By making a modest donation you will receive a Key Code that will remove these limitations." & vbCrLf & _
-                                    vbCrLf & _
-                                    "Using the menu bar above, click Help > Donate."
 
     Private Sub btnUndoSource_Click(sender As System.Object, e As System.EventArgs) Handles btnUndoSource.Click
         '******************************************************************************

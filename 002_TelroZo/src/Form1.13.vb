@@ -11,7 +11,6 @@ Partial Public Class Form1
     ''' <summary>
     ''' Shown by import when the program is unlicensed and giCountFamilies is above 2.
     ''' </summary>
-    Const sMAXFAMILIES As String = "You cannot add another family." & vbCrLf & vbCrLf & "The free version of XY Family Tree allows 2 families, each with a maximum of 50 people." & vbCrLf & vbCrLf & "By making a modest donation you will receive a Key Code that will remove these limitations." & vbCrLf & vbCrLf & "Using the menu bar above, click Help > Donate."
 
     ''' <summary>
     ''' Steps forward through garrVisitedPerson. giPointer is the current slot and never passes the

@@ -7,10 +7,6 @@ Imports System.Security.Cryptography
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Const sMAXFAMILIES = "You cannot add another family." & vbCrLf & vbCrLf & _
-               "The free version of XY Family Tree allows 2 families, each with a maximum of 50 people." & vbCrLf & vbCrLf & _
-               "By making a modest donation you will receive a Key Code that will remove these limitations." & vbCrLf & vbCrLf & _
-               "Using the menu bar above, click Help > Donate."
 
     ''' <summary>
     ''' With Check False the worker always starts. Otherwise it starts only when CheckUpdate returns

@@ -7,6 +7,7 @@ Imports Ionic.Zip
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
+    Private gi_GetSource_counter As Integer
 
     ''' <summary>
     ''' Fills DataGridViewSpouse with every partner of the person at gArrPerson row iRow. A row

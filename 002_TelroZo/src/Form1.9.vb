@@ -3,19 +3,6 @@ Option Strict Off
 Option Explicit On
 Partial Public Class Form1
 	Inherits System.Windows.Forms.Form
-    ''' <summary>
-    ''' Shown when the free-version limit blocks an add.
-    ''' </summary>
-    Private Const sMAXPEOPLE As String = "You cannot add another person to this family." & vbCrLf _
-& vbCrLf & "The free version of XY Family Tree allows 2 families, each with a maximum of 50 people." & vbCrLf _
-& vbCrLf & "By making a modest donation you will receive a Key Code that will remove these limitations." & vbCrLf _
-& vbCrLf & "Using the menu bar above, click Help > Donate."
-    ''' <summary>
-    ''' Shown as a notice when an add is still allowed under the free-version limit.
-    ''' </summary>
-    Private Const sNOTLICENSED As String = "The free version of XY Family Tree allows 2 families, each with a maximum of 50 people." & vbCrLf _
-   & vbCrLf & "If you make a modest donation you will receive a Key Code that will allow unlimited families and people." & vbCrLf _
-   & vbCrLf & "Using the menu bar above, click Help > Donate."
 
 
 	Private Sub btnMother_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnMother.Click

@@ -1,7 +1,5 @@
 Partial Module Module1
 
-    Public Const MB = "PELDAREL Family Tree"
-
 #Region "Locking Files"
     Public Sub CreateEmptyLock()
         Try

@@ -5,7 +5,6 @@ Imports VB = Microsoft.VisualBasic
 Imports System.IO
 Imports System.Math
 Imports VB2 = Microsoft.VisualBasic
-Imports Microsoft.VisualBasic.FileIO
 Imports System.Text.RegularExpressions
 Imports System.Web 'for HTML processing
 Imports System.Convert
@@ -16,10 +15,6 @@ Module Module1
     Public gsFilePath, gsFamilyPath As String
 
     Public gbStop As Boolean
-
-    Public gArrPerson(,) As String
-    Public gArrSource(,) As String
-    Public gArrLinkPersonSource(,) As String
 
     ''' <summary>
     ''' Writes person_web.xyt into the upload folder, applying the privacy settings from

@@ -1,8 +1,6 @@
 Partial Module Module1
     'Shared strings
 
-    Public Const ERRORSUFFIX As String = vbCrLf & vbCrLf & "Click OK to send this error for analysis? " & vbCrLf & _
-                    "This will help to improve the program." & vbCrLf & "No private data will be sent."
 
     'Main variables and arrays
 

@@ -404,6 +404,49 @@ Partial Public Class fDialogueExport
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reads back what SaveSettings writes to printsettings.cfg. Without the file nothing changes.
+    ''' </summary>
+    Private Sub ReadSettings()
+        Try
+            If Not System.IO.File.Exists(gsFilePath + "printsettings.cfg") Then Exit Sub
+            Dim sKey, sValue, sLine As String
+            Dim filenum As Integer = FreeFile()
+            Dim dicColor As New Collections.Generic.Dictionary(Of String, Integer)
+            FileOpen(filenum, gsFilePath + "printsettings.cfg", OpenMode.Input)
+            Do While Not EOF(filenum)
+                sLine = LineInput(filenum)
+                If InStr(sLine, "=") = 0 Then Continue Do
+                sKey = Microsoft.VisualBasic.Left(sLine, InStr(sLine, "=") - 1)
+                sValue = Mid(sLine, InStr(sLine, "=") + 1)
+                Select Case sKey
+                    Case "chkLandscape" : chkLandscape.Checked = CBool(sValue)
+                    Case "ComboBoxDirection" : ComboBoxDirection.Text = sValue
+                    Case "CheckBoxShowPicture" : CheckBoxShowPicture.Checked = CBool(sValue)
+                    Case "CheckBoxShowBackground" : CheckBoxShowBackground.Checked = CBool(sValue)
+                    Case "TextBoxHeight" : TextBoxHeight.Text = sValue
+                    Case "TextBoxWidth" : TextBoxWidth.Text = sValue
+                    Case "ComboBoxGenAfter" : ComboBoxGenAfter.Text = sValue
+                    Case "ComboBoxGenBefore" : ComboBoxGenBefore.Text = sValue
+                    Case "ComboBoxCornerRadius" : ComboBoxCornerRadius.Text = sValue
+                    Case "CheckBoxShowDates" : CheckBoxShowDates.Checked = CBool(sValue)
+                    Case "ComboBoxIDClusterSize" : ComboBoxIDClusterSize.Text = sValue
+                    Case Else : dicColor(sKey) = CInt(Val(sValue))
+                End Select
+            Loop
+            FileClose(filenum)
+            For Each ctl As Control In New Control() {btnColorChild1, btnColorMale, btnColorFemale, lblIDCluster}
+                If dicColor.ContainsKey(ctl.Name & "R") AndAlso dicColor.ContainsKey(ctl.Name & "G") AndAlso dicColor.ContainsKey(ctl.Name & "B") Then
+                    Dim c As Color = Color.FromArgb(dicColor(ctl.Name & "R"), dicColor(ctl.Name & "G"), dicColor(ctl.Name & "B"))
+                    ' SaveSettings stores the ID cluster's text colour and the buttons' background.
+                    If ctl Is lblIDCluster Then ctl.ForeColor = c Else ctl.BackColor = c
+                End If
+            Next
+        Catch ex As Exception
+            MsgBox(Err.Description, MsgBoxStyle.OkOnly)
+        End Try
+    End Sub
+
     Private Sub btnSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSettings.Click
         SaveSettings()
     End Sub

@@ -191,7 +191,7 @@ Partial Class fDialogueExport
         '
         'btnPerson
         '
-        Me.btnPerson.Image = My.Resources.Resources.Marian1
+        Me.btnPerson.Image = My.Resources.Resources.Zentavan1
         Me.btnPerson.Location = New System.Drawing.Point(8, 120)
         Me.btnPerson.Name = "btnPerson"
         Me.btnPerson.Size = New System.Drawing.Size(44, 64)
@@ -202,7 +202,7 @@ Partial Class fDialogueExport
         '
         'btnFamily
         '
-        Me.btnFamily.Image = My.Resources.Resources.Marian2
+        Me.btnFamily.Image = My.Resources.Resources.Zentavan2
         Me.btnFamily.Location = New System.Drawing.Point(102, 120)
         Me.btnFamily.Name = "btnFamily"
         Me.btnFamily.Size = New System.Drawing.Size(44, 64)
