@@ -33,7 +33,6 @@ Public Module TestFamily
         If Directory.Exists(gsFamilyPath) Then Directory.Delete(gsFamilyPath, True)
         Directory.CreateDirectory(gsFamilyPath & "links\")
         Directory.CreateDirectory(gsFamilyPath & "my_files\")
-        File.WriteAllText(gsFilePath & "families\do_not_delete.me", "")
         ReDim gArrPerson(18, People.GetLength(0))
         For i As Integer = 0 To People.GetLength(0) - 1
             For j As Integer = 0 To 17
