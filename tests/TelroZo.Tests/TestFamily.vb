@@ -29,8 +29,12 @@ Public Module TestFamily
     Public Function Open() As TelroZo.Form1
         Close()
         gsFilePath = DataPath
+        ' Each test starts as a first run: no other family and no settings.
+        If Directory.Exists(gsFilePath & "families") Then Directory.Delete(gsFilePath & "families", True)
+        For Each cfg As String In Directory.GetFiles(gsFilePath, "*.cfg")
+            File.Delete(cfg)
+        Next
         gsFamilyPath = gsFilePath & "families\" & FamilyName & "\"
-        If Directory.Exists(gsFamilyPath) Then Directory.Delete(gsFamilyPath, True)
         Directory.CreateDirectory(gsFamilyPath & "links\")
         Directory.CreateDirectory(gsFamilyPath & "my_files\")
         ReDim gArrPerson(18, People.GetLength(0))
