@@ -64,7 +64,7 @@ Partial Public Class Form1
                 Me.Refresh()
                 ' Wait=True with Timeout -1 blocks until ReadGedcom.exe exits, so LoadFamilyNames
                 ' sees the imported families.
-                Dim iResult As Integer = Shell(gsConfigPath & "ReadGedcom.exe", vbNormalFocus, True, -1)
+                Dim iResult As Integer = Shell(Path.Combine(Application.StartupPath, "ReadGedcom.exe"), vbNormalFocus, True, -1)
                 LoadFamilyNames()
             End If
         Catch er As Exception

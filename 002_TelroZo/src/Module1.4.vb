@@ -76,7 +76,7 @@ Partial Module Module1
 
             Dim sParentID As String
             'alle kinder der vorhandenen person auswählen:
-            If iarrFinalPerson(1) <> 0 Then
+            If iarrFinalPerson(0) <> 0 Then
                 For t = 0 To iarrFinalPerson.GetUpperBound(0) - 1
                     arrFinalPerson(t) = CStr(iarrFinalPerson(t))
                     ReDim Preserve arrFinalPerson(arrFinalPerson.GetUpperBound(0) + 1)
@@ -85,7 +85,7 @@ Partial Module Module1
 
 
             iarrChildPerson = iarrFinalPerson
-            Do Until iarrChildPerson.GetUpperBound(0) <= 1
+            Do Until iarrChildPerson(0) = 0
                 'sortieren:
                 iPeopleCount += 1
                 ReDim arrNextGenPerson(0)
@@ -153,9 +153,9 @@ Partial Module Module1
             Dim arrDoubleRemove() As String
             Dim arrFinalRowPerson(), arrThisRowPerson() As String
 
-            ' Without more than one collected entry no data file is written; only the picture loop
+            ' Without a collected entry no data file is written; only the picture loop
             ' below runs.
-            If arrFinalPerson.GetUpperBound(0) > 1 Then
+            If arrFinalPerson.GetUpperBound(0) > 0 Then
                 ' Sorting puts equal IDs next to each other so the loop below can blank repeats.
                 ' IDs compare as strings, so "10" sorts before "9", which does not affect
                 ' equality.
