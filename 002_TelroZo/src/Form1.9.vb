@@ -218,7 +218,7 @@ Partial Public Class Form1
         End Try
 
 	End Sub
-	Private Sub SeeMarriage(intRow As Integer)
+	Friend Sub SeeMarriage(intRow As Integer)
         Try
 
             CloseForm("fclsChildMarriage")
@@ -304,7 +304,7 @@ Partial Public Class Form1
             MsgBox(strMessage, MsgBoxStyle.OkOnly, "XY Family Tree")
         End Try
     End Sub
-	Private Sub SeeOther(intRow As Integer)
+	Friend Sub SeeOther(intRow As Integer)
         Try
 
             CloseForm("fclsChildOther")
