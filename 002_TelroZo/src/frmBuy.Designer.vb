@@ -28,14 +28,14 @@ Partial Class frmBuy
         '
         Me.Label1.Location = New System.Drawing.Point(12, 12)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(336, 110)
+        Me.Label1.Size = New System.Drawing.Size(336, 80)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "The free version allows 2 families, each with up to 50 people." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
             "A contribution to the development, a donation or other help such as promotion on a website or useful suggestions, is rewarded with a Key Code that removes these limits and enables the bonus features."
         '
         'btnContribute
         '
-        Me.btnContribute.Location = New System.Drawing.Point(192, 130)
+        Me.btnContribute.Location = New System.Drawing.Point(192, 100)
         Me.btnContribute.Name = "btnContribute"
         Me.btnContribute.Size = New System.Drawing.Size(75, 24)
         Me.btnContribute.TabIndex = 1
@@ -45,7 +45,7 @@ Partial Class frmBuy
         'btnClose
         '
         Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnClose.Location = New System.Drawing.Point(273, 130)
+        Me.btnClose.Location = New System.Drawing.Point(273, 100)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(75, 24)
         Me.btnClose.TabIndex = 2
@@ -58,7 +58,7 @@ Partial Class frmBuy
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnClose
-        Me.ClientSize = New System.Drawing.Size(360, 166)
+        Me.ClientSize = New System.Drawing.Size(360, 136)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnContribute)
         Me.Controls.Add(Me.Label1)
