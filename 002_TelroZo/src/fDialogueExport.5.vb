@@ -292,7 +292,7 @@ Partial Public Class fDialogueExport
             sHTML = Replace(sHTML, "\", "/")
             ' The name is the title plus the button name without "btn", e.g. "TVAerialLeft";
             ' OpenMode.Output overwrites an existing file.
-            sHTMLPath = gsFamilyPath + "my_files\" + sN + Mid(sender.name, 4) + ".htm "
+            sHTMLPath = gsFamilyPath + "my_files\" + sN + Mid(sender.name, 4) + ".htm"
 
             FileOpen(1, sHTMLPath, OpenMode.Output)
             output(0) = sHTML

@@ -297,8 +297,8 @@ Partial Public Class fDialogueExport
             sHtml = Replace(sHtml, "\", "/")
 
             ' Mid drops "btn", so the two buttons write separate files, such as the title followed
-            ' by "EggTimerUp.htm " or "EggTimerDown.htm ".
-            sFileName = gsFamilyPath & "my_files\" & sTitle & Mid(sender.name, 4) & ".htm "
+            ' by "EggTimerUp.htm" or "EggTimerDown.htm".
+            sFileName = gsFamilyPath & "my_files\" & sTitle & Mid(sender.name, 4) & ".htm"
             ' File number 1 is fixed, and Output mode overwrites an existing file of the same
             ' name.
             FileOpen(1, sFileName, OpenMode.Output)
