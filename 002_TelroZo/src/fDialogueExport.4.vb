@@ -107,9 +107,9 @@ Partial Public Class fDialogueExport
                 '3. Parents
                 sPeopleSingle = ""
                 sPeopleSingle = getPersonFromID(iParentIDs(0, 0), True, False, False, 40, True, 1, True) & "<br><br>" & getPersonFromID(iParentIDs(0, 1), True, False, False, 40, True, 1, True)
-                ' The text is exactly the separator only when both parent lookups returned empty
-                ' text.
-                If sPeopleSingle <> "<br><br>" Then
+                ' getPersonFromID gives &nbsp; for an unknown parent, so this is the text when both are
+                ' unknown.
+                If sPeopleSingle <> "&nbsp;<br><br>&nbsp;" Then
                     sHTMLpage = Replace(sHTMLpage, "aaaparents1", "<span class='subheading'>Parents</span><br>" & sPeopleSingle)
 
                 Else
@@ -280,7 +280,7 @@ Partial Public Class fDialogueExport
                 '3. Parents
                 sPeopleSingle = ""
                 sPeopleSingle = getPersonFromID(iParentIDs(0, 0), True, False, False, 40, True, 1, True) & "<br><br>" & getPersonFromID(iParentIDs(0, 1), True, False, False, 40, True, 1, True)
-                If sPeopleSingle <> "<br><br>" Then
+                If sPeopleSingle <> "&nbsp;<br><br>&nbsp;" Then
                     sHTMLpage = Replace(sHTMLpage, "aaaparents1", "<span class='subheading'>Parents</span><br>" & sPeopleSingle)
                 Else
                     sHTMLpage = Replace(sHTMLpage, "aaaparents1", "Parents not known")
@@ -313,7 +313,7 @@ Partial Public Class fDialogueExport
                 '31. Parents
                 sPeopleSingle = ""
                 sPeopleSingle = getPersonFromID(iParentIDs(1, 0), True, False, False, 40, True, 1, True) & "<br><br>" & getPersonFromID(iParentIDs(1, 1), True, False, False, 40, True, 1, True)
-                If sPeopleSingle <> "<br><br>" Then
+                If sPeopleSingle <> "&nbsp;<br><br>&nbsp;" Then
                     sHTMLpage = Replace(sHTMLpage, "aaaparents2", "<span class='subheading'>Parents</span><br>" & sPeopleSingle)
                 Else
                     sHTMLpage = Replace(sHTMLpage, "aaaparents2", "Parents not known")

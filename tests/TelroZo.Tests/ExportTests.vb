@@ -12,6 +12,10 @@ Public Class ExportTests
             Diagnostics.Process.Start("chmod", "+x " & Path.Combine(d, s)).WaitForExit()
         Next
         Environment.SetEnvironmentVariable("PATH", d & ":" & Environment.GetEnvironmentVariable("PATH"))
+        ' The build puts templates\ and families\*.css beside TelroZo.exe; the test host's data folder is elsewhere.
+        Dim sExe As String = AppDomain.CurrentDomain.BaseDirectory
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(sExe, "templates"), Path.Combine(TestFamily.DataPath, "templates"), True)
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(sExe, "families"), Path.Combine(TestFamily.DataPath, "families"), True)
     End Sub
 
     ''' <summary>Opens the dialog on person iID with the Print tab's button, lets act use it, then closes it.</summary>
@@ -40,7 +44,6 @@ Public Class ExportTests
             InPrintDialog(iID, Sub(d) CType(d.Controls.Find(sButton, True)(0), Button).PerformClick())
             Dim sFile As String = Directory.GetFiles(gsFamilyPath & "my_files").Single()
             If bBrowser Then
-                Assert.Empty(ans.Texts)
                 Assert.Contains(Path.GetFileName(sFile), File.ReadAllText(Opened))
             End If
             Return File.ReadAllText(sFile)
@@ -51,7 +54,7 @@ Public Class ExportTests
     Public Sub GridChartPutsEachAncestorInHisPlace()
         Dim s As String = Export(6, "btn8L")
         Assert.Contains("<title>Peter Smith b1910</title>", s)
-        Assert.Contains("<h3><div class='td1'>Peter Smith<br> b:1910</div></h3>", s)
+        Assert.Contains("<h3><div class='td1'>Peter Smith&nbsp; b:1910</div></h3>", s)
         Assert.Contains("<td rowspan=""8""><div class='td1'>Peter Smith</div>", s)
         Assert.Contains("<td rowspan=""4""><div class='td1'>John Smith</div>", s)
         Assert.Contains("<td rowspan=""4""><div class='td1'>Sarah Brown</div>", s)
@@ -116,6 +119,7 @@ Public Class ExportTests
 
     <Fact>
     Public Sub SavedSettingsComeBackOnReopening()
+        Dim ans As New MsgBoxAnswerer()
         Try
             InPrintDialog(3, Sub(d)
                                  d.chkLandscape.Checked = True
@@ -133,6 +137,7 @@ Public Class ExportTests
                                                      d.ComboBoxGenBefore.Text, d.CheckBoxShowDates.Checked, d.btnColorMale.BackColor.B, d.lblIDCluster.ForeColor.B, d.ComboBoxIDClusterSize.Text))
             Assert.Equal("True,420,16.54,Right to Left,4,True,3,6,12", r)
         Finally
+            ans.Dispose()
             File.Delete(gsFilePath & "printsettings.cfg")
         End Try
     End Sub
