@@ -2,6 +2,7 @@
 ' my_files\ with the people in place. browser.cfg names Firefox, and a stand-in "firefox" (and
 ' "xdg-open") first on PATH only notes what it was asked to open.
 Public Class ExportTests
+    Implements IDisposable
     Private Shared ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "exporttests-opened.txt")
 
     Shared Sub New()
@@ -12,21 +13,31 @@ Public Class ExportTests
             Diagnostics.Process.Start("chmod", "+x " & Path.Combine(d, s)).WaitForExit()
         Next
         Environment.SetEnvironmentVariable("PATH", d & ":" & Environment.GetEnvironmentVariable("PATH"))
-        ' The build puts templates\ and families\*.css beside TelroZo.exe; the test host's data folder is elsewhere.
-        Dim sExe As String = AppDomain.CurrentDomain.BaseDirectory
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(sExe, "templates"), Path.Combine(TestFamily.DataPath, "templates"), True)
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(sExe, "families"), Path.Combine(TestFamily.DataPath, "families"), True)
     End Sub
 
-    ''' <summary>Opens the dialog on person iID with the Print tab's button, lets act use it, then closes it.</summary>
-    Private Shared Sub InPrintDialog(iID As Integer, act As Action(Of fDialogueExport))
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TestFamily.Close()
+    End Sub
+
+    ''' <summary>Opens the family on person iID, with Firefox in browser.cfg and what the build puts
+    ''' beside TelroZo.exe (templates\, families\*.css) also in the test host's data folder.</summary>
+    Private Shared Function OpenOn(iID As Integer) As Form1
         Dim f As Form1 = TestFamily.Open()
-        f.DoubleClickPerson(GetPersonRowFromID(iID))
+        For Each s As String In {"templates", "families"}
+            My.Computer.FileSystem.CopyDirectory(Path.Combine(Path.GetDirectoryName(New Uri(GetType(Form1).Assembly.CodeBase).LocalPath), s), Path.Combine(TestFamily.DataPath, s), True)
+        Next
         File.WriteAllText(gsFilePath & "browser.cfg", "Browser=Firefox" & vbCrLf)
+        f.DoubleClickPerson(GetPersonRowFromID(iID))
+        Return f
+    End Function
+
+    ''' <summary>Opens the dialog with the Print tab's button, lets act use it, then closes it.</summary>
+    Private Shared Sub InPrintDialog(f As Form1, act As Action(Of fDialogueExport))
         File.Delete(Opened)
         Dim t As New Timer With {.Interval = 50}
+        Dim d As fDialogueExport = Nothing
         AddHandler t.Tick, Sub()
-                               Dim d As fDialogueExport = Application.OpenForms.OfType(Of fDialogueExport)().FirstOrDefault()
+                               d = Application.OpenForms.OfType(Of fDialogueExport)().FirstOrDefault()
                                If d Is Nothing OrElse Not d.Visible Then Return
                                t.Stop()
                                act(d)
@@ -36,12 +47,13 @@ Public Class ExportTests
         f.TabControl1.SelectedTab = f.TabPage6
         f.btnPrint.PerformClick()
         t.Dispose()
+        d.Dispose()
     End Sub
 
     ''' <summary>Clicks the named button of the dialog on person iID; returns the one file written into my_files\.</summary>
     Private Shared Function Export(iID As Integer, sButton As String, Optional bBrowser As Boolean = True) As String
         Using ans As New MsgBoxAnswerer()
-            InPrintDialog(iID, Sub(d) CType(d.Controls.Find(sButton, True)(0), Button).PerformClick())
+            InPrintDialog(OpenOn(iID), Sub(d) CType(d.Controls.Find(sButton, True)(0), Button).PerformClick())
             Dim sFile As String = Directory.GetFiles(gsFamilyPath & "my_files").Single()
             If bBrowser Then
                 Assert.Contains(Path.GetFileName(sFile), File.ReadAllText(Opened))
@@ -119,9 +131,9 @@ Public Class ExportTests
 
     <Fact>
     Public Sub SavedSettingsComeBackOnReopening()
-        Dim ans As New MsgBoxAnswerer()
-        Try
-            InPrintDialog(3, Sub(d)
+        Using ans As New MsgBoxAnswerer()
+            Dim f As Form1 = OpenOn(3)
+            InPrintDialog(f, Sub(d)
                                  d.chkLandscape.Checked = True
                                  d.TextBoxWidth.Text = "420"
                                  d.ComboBoxDirection.Text = "Right to Left"
@@ -133,19 +145,16 @@ Public Class ExportTests
                                  d.btnSaveSettings.PerformClick()
                              End Sub)
             Dim r As String = ""
-            InPrintDialog(3, Sub(d) r = String.Join(",", d.chkLandscape.Checked, d.TextBoxWidth.Text, d.TextBoxWidthInches.Text, d.ComboBoxDirection.Text,
+            InPrintDialog(f, Sub(d) r = String.Join(",", d.chkLandscape.Checked, d.TextBoxWidth.Text, d.TextBoxWidthInches.Text, d.ComboBoxDirection.Text,
                                                      d.ComboBoxGenBefore.Text, d.CheckBoxShowDates.Checked, d.btnColorMale.BackColor.B, d.lblIDCluster.ForeColor.B, d.ComboBoxIDClusterSize.Text))
             Assert.Equal("True,420,16.54,Right to Left,4,True,3,6,12", r)
-        Finally
-            ans.Dispose()
-            File.Delete(gsFilePath & "printsettings.cfg")
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub IDClusterSizeTakesOnlyNumbers()
         Using ans As New MsgBoxAnswerer()
-            InPrintDialog(3, Sub(d)
+            InPrintDialog(OpenOn(3), Sub(d)
                                  d.ComboBoxIDClusterSize.Visible = True
                                  d.ComboBoxIDClusterSize.Focus()
                                  d.ComboBoxIDClusterSize.Text = "x"
