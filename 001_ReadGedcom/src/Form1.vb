@@ -136,6 +136,7 @@ Public Class Form1
         Dim strFamName As String
         Dim strDir As String
         Try
+            If Not My.Computer.FileSystem.DirectoryExists(gsFilePath & "families\") Then Return False
             For Each foundFile As String In My.Computer.FileSystem.GetDirectories(gsFilePath & "families\", FileIO.SearchOption.SearchTopLevelOnly)
                 strDir = foundFile
                 ' "families\" is 9 characters, so Mid from Len(gsFilePath) + 10 gives the folder
@@ -632,7 +633,7 @@ Public Class Form1
             Next iW
             FileClose(2)
             ' Now write the  actual source data
-            iD = 0
+            iD = -1
             WriteLine(1, "ID", "SourcePath", "Text")
             For iW = 0 To garrSource.GetUpperBound(1)
                 If garrSource(0, iW) = "" Or garrSource(1, iW) = "" Then
@@ -640,6 +641,7 @@ Public Class Form1
                     ' After RationaliseSource, rows with the same index are consecutive, so only
                     ' the first row of each group is written.
                     If iD <> garrSource(4, iW) Then
+                        gbHasImages = True
                         Write(1, garrSource(4, iW))
                         If garrSource(1, iW) <> "" Then
                             ' A path containing ":" is treated as absolute and written as it is.
