@@ -66,18 +66,29 @@ Public Module TestFamily
         gArrLinkPersonSource = Table({"PersonID", "SourceID", "Comment", ""}, {"3", "1", "taken in 1900", ""})
         SaveLinkPersonSource()
         File.WriteAllText(gsFilePath & "xyft.cfg", "StartID=1" & vbCrLf & "Dataset=" & FamilyName & vbCrLf)
+        ' No start-up check of the update server.
+        SaveUpdateVersion(False)
+        SaveLastMessage("Never check again")
         giStartPerson = 0
         Dim f As TelroZo.Form1 = TelroZo.My.MyProject.Forms.Form1
-        f.Show()
-        Application.DoEvents()
+        Using ans As New MsgBoxAnswerer()
+            f.Show()
+            Application.DoEvents()
+            OpenMessages = ans.AllText
+        End Using
         Return f
     End Function
 
+    ''' <summary>The message boxes shown while the window opened.</summary>
+    Public OpenMessages As String
+
     ''' <summary>Closes every window the program opened and drops the main window's default instance.</summary>
     Public Sub Close()
-        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If frm.GetType().Assembly Is GetType(TelroZo.Form1).Assembly Then frm.Dispose()
-        Next
+        Using ans As New MsgBoxAnswerer()
+            For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If frm.GetType().Assembly Is GetType(TelroZo.Form1).Assembly Then frm.Dispose()
+            Next
+        End Using
         TelroZo.My.MyProject.Forms.Form1 = Nothing
         gbChanged = False
     End Sub
