@@ -36,10 +36,12 @@ Public Class FormsFamilyToolsTests
     Public Sub KinshipShowsParentSiblingAndCousinByGenerationAndLine()
         Dim f As Form1 = TestFamily.Open()
         Try
-            Dim sPeter As String = KinshipOf(f, 6)
-            Assert.Contains("Parent|Direct line: John Smith - Father", sPeter)
-            Assert.Contains("Focus|Via Grandparents: Lucy Hall - First Cousin", sPeter)
-            Assert.Contains("Focus|Via Parents: Anne Smith - Sister", KinshipOf(f, 3))
+            Using New MsgBoxAnswerer()
+                Dim sPeter As String = KinshipOf(f, 6)
+                Assert.Contains("Parent|Direct line: John Smith - Father", sPeter)
+                Assert.Contains("Focus|Via Grandparents: Lucy Hall - First Cousin", sPeter)
+                Assert.Contains("Focus|Via Parents: Anne Smith - Sister", KinshipOf(f, 3))
+            End Using
         Finally
             TestFamily.Close()
         End Try
@@ -58,21 +60,23 @@ Public Class FormsFamilyToolsTests
                             x.DialogResult = DialogResult.OK
                         End Sub)
                 f.ExportXYXchangeToolStripMenuItem.PerformClick()
-                OnShown(Function(x) TypeOf x Is fImportXYX,
-                        Sub(x)
-                            Dim i As fImportXYX = DirectCast(x, fImportXYX)
-                            i.TextBoxFile.Text = sOpen & "my_files\exp_zipped.xyx"
-                            i.TextBoxName.Text = "TestFamCopy"
-                            i.btnImport.PerformClick()
-                        End Sub)
-                f.ImportXYXchangeToolStripMenuItem.PerformClick()
+                ' A free copy may import up to three families in all.
+                For Each sName As String In {"TestFamCopy", "TestFamCopy2"}
+                    OnShown(Function(x) TypeOf x Is fImportXYX,
+                            Sub(x)
+                                Dim i As fImportXYX = DirectCast(x, fImportXYX)
+                                i.TextBoxFile.Text = sOpen & "my_files\exp_zipped.xyx"
+                                i.TextBoxName.Text = sName
+                                i.btnImport.PerformClick()
+                            End Sub)
+                    f.ImportXYXchangeToolStripMenuItem.PerformClick()
+                Next
 
                 Assert.Equal(File.ReadAllText(sOpen & "person.xyt"), File.ReadAllText(sNew & "person.xyt"))
                 Assert.True(File.Exists(sNew & "links\photo.jpg"))
                 Assert.Equal(sOpen, gsFamilyPath)
-                Assert.Contains("TestFamCopy", f.ToolStripCboNames.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
+                Assert.Contains("TestFamCopy2", f.ToolStripCboNames.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
 
-                ' Now three families: the free version shows the limit and no import form.
                 Dim bShown As Boolean
                 Dim tmr = OnShown(Function(x) TypeOf x Is fImportXYX,
                                   Sub(x)
@@ -86,7 +90,6 @@ Public Class FormsFamilyToolsTests
             End Using
         Finally
             TestFamily.Close()
-            If Directory.Exists(sNew) Then Directory.Delete(sNew, True)
         End Try
     End Sub
 
@@ -119,37 +122,36 @@ Public Class FormsFamilyToolsTests
     <Fact>
     Public Sub PrivacyRulesChangeWhatTheUploadWrites()
         Dim f As Form1 = TestFamily.Open()
-        Dim sCfg As String = gsFilePath & "xyprivacy.cfg"
         Dim bShown As Boolean
         Try
-            File.Delete(sCfg)
-            OnShown(Function(x) TypeOf x Is fPrivacy,
-                    Sub(x)
-                        Dim p As fPrivacy = DirectCast(x, fPrivacy)
-                        p.CheckBoxReplaceForenames.Checked = True
-                        p.TextBoxForenamesWith.Text = "secret"
-                        p.btnOK.PerformClick()
-                    End Sub)
-            f.ToolStripMenuItemPrivacyRules.PerformClick()
-            Directory.CreateDirectory(gsFilePath & "upload\")
-            SavePersonForUpload()
-            Dim sOut As String = File.ReadAllText(gsFilePath & "upload\person_web.xyt")
-            ' Peter (born 1910) is within the 120 years; George (1850) is not.
-            Assert.Contains("""secret""", sOut)
-            Assert.Contains("""xxxx""", sOut)
-            Assert.Contains("""George""", sOut)
-            Assert.DoesNotContain("""Peter""", sOut)
+            Using New MsgBoxAnswerer()
+                OnShown(Function(x) TypeOf x Is fPrivacy,
+                        Sub(x)
+                            Dim p As fPrivacy = DirectCast(x, fPrivacy)
+                            p.CheckBoxReplaceForenames.Checked = True
+                            p.TextBoxForenamesWith.Text = "secret"
+                            p.btnOK.PerformClick()
+                        End Sub)
+                f.ToolStripMenuItemPrivacyRules.PerformClick()
+                Directory.CreateDirectory(gsFilePath & "upload\")
+                SavePersonForUpload()
+                Dim sOut As String = File.ReadAllText(gsFilePath & "upload\person_web.xyt")
+                ' Peter (born 1910) is within the 120 years; George (1850) is not.
+                Assert.Contains("""secret""", sOut)
+                Assert.Contains("""xxxx""", sOut)
+                Assert.Contains("""George""", sOut)
+                Assert.DoesNotContain("""Peter""", sOut)
 
-            OnShown(Function(x) TypeOf x Is fPrivacy,
-                    Sub(x)
-                        Dim p As fPrivacy = DirectCast(x, fPrivacy)
-                        bShown = p.CheckBoxReplaceForenames.Checked AndAlso p.TextBoxForenamesWith.Text = "secret"
-                        p.Close()
-                    End Sub)
-            f.ToolStripMenuItemPrivacyRules.PerformClick()
-            Assert.True(bShown)
+                OnShown(Function(x) TypeOf x Is fPrivacy,
+                        Sub(x)
+                            Dim p As fPrivacy = DirectCast(x, fPrivacy)
+                            bShown = p.CheckBoxReplaceForenames.Checked AndAlso p.TextBoxForenamesWith.Text = "secret"
+                            p.Close()
+                        End Sub)
+                f.ToolStripMenuItemPrivacyRules.PerformClick()
+                Assert.True(bShown)
+            End Using
         Finally
-            File.Delete(sCfg)
             TestFamily.Close()
         End Try
     End Sub
@@ -157,30 +159,28 @@ Public Class FormsFamilyToolsTests
     <Fact>
     Public Sub BrowserChoiceIsWrittenAndReadByTheExportDialogue()
         Dim f As Form1 = TestFamily.Open()
-        Dim sCfg As String = gsFilePath & "browser.cfg"
         Dim bWarnIE As Boolean
         Try
-            File.Delete(sCfg)
-            OnShown(Function(x) TypeOf x Is fBrowser,
-                    Sub(x)
-                        Dim b As fBrowser = DirectCast(x, fBrowser)
-                        b.ListBox1.SelectedItem = "Internet Explorer"
-                        b.btnOK.PerformClick()
-                    End Sub)
-            f.ToolStripMenuItemBrowser.PerformClick()
-            Assert.Equal("Browser=Internet Explorer", File.ReadAllText(sCfg).Trim())
+            Using New MsgBoxAnswerer()
+                OnShown(Function(x) TypeOf x Is fBrowser,
+                        Sub(x)
+                            Dim b As fBrowser = DirectCast(x, fBrowser)
+                            b.ListBox1.SelectedItem = "Internet Explorer"
+                            b.btnOK.PerformClick()
+                        End Sub)
+                f.ToolStripMenuItemBrowser.PerformClick()
+                Assert.Equal("Browser=Internet Explorer", File.ReadAllText(gsFilePath & "browser.cfg").Trim())
 
-            Using ans As New MsgBoxAnswerer()
                 OnShown(Function(x) TypeOf x Is fDialogueExport,
                         Sub(x)
                             bWarnIE = DirectCast(x, fDialogueExport).lblWarnIE.Visible
                             x.Close()
                         End Sub)
+                f.TabControl1.SelectedTab = f.TabPage6
                 f.btnPrint.PerformClick()
+                Assert.True(bWarnIE)
             End Using
-            Assert.True(bWarnIE)
         Finally
-            File.Delete(sCfg)
             TestFamily.Close()
         End Try
     End Sub
