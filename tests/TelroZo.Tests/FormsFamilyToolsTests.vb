@@ -17,13 +17,14 @@ Public Class FormsFamilyToolsTests
     End Function
 
     Private Shared Function KinshipOf(f As Form1, iRow As Integer) As String
-        Dim s As String = ""
+        Dim s As String = "", sGen As String = ""
         f.DoubleClickPerson(iRow, 0)
         OnShown(Function(x) TypeOf x Is fKinship,
                 Sub(x)
                     For Each r As DataGridViewRow In DirectCast(x, fKinship).DataGridView1.Rows
+                        If r.HeaderCell.Value IsNot Nothing Then sGen = r.HeaderCell.Value
                         For Each c As DataGridViewCell In r.Cells
-                            s &= r.HeaderCell.Value & "|" & c.OwningColumn.HeaderText & ": " & c.Value & vbLf
+                            s &= sGen & "|" & c.OwningColumn.HeaderText & ": " & c.Value & vbLf
                         Next
                     Next
                     x.Close()
@@ -38,7 +39,7 @@ Public Class FormsFamilyToolsTests
         Try
             Using New MsgBoxAnswerer()
                 Dim sPeter As String = KinshipOf(f, 6)
-                Assert.Contains("Parent|Direct line: John Smith - Father", sPeter)
+                Assert.Contains("Parent|Direct line: Sarah Brown - Mother", sPeter)
                 Assert.Contains("Focus|Via Grandparents: Lucy Hall - First Cousin", sPeter)
                 Assert.Contains("Focus|Via Parents: Anne Smith - Sister", KinshipOf(f, 3))
             End Using
