@@ -60,7 +60,9 @@ Public Module TestFamily
         gArrOther = Table({"AssociationID", "LeftID", "RightID", "DateOfAssociation", "EndOfAssociation", "LeftNotes", "RightNotes", ""},
                           {"1", "3", "8", "1900", "", "partner in trade", "", ""})
         SaveOther()
-        File.WriteAllBytes(gsFamilyPath & "links\photo.jpg", New Byte() {})
+        Using bmp As New Drawing.Bitmap(8, 8)
+            bmp.Save(gsFamilyPath & "links\photo.jpg", Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
         gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "photo.jpg", "John at work", ""})
         SaveSource()
         gArrLinkPersonSource = Table({"PersonID", "SourceID", "Comment", ""}, {"3", "1", "taken in 1900", ""})
