@@ -203,7 +203,7 @@ Partial Public Class Form1
             fclsChildAddMarriage.piRowSpouse = CInt(TextBoxCurrentRow.Text)
 
             fclsChildAddMarriage.TextBoxFocalDOB.Text = TextBoxDOB.Text
-            fclsChildAddMarriage.TextBoxFocalDOD.Text = TextBoxWhereDied.Text
+            fclsChildAddMarriage.TextBoxFocalDOD.Text = TextBoxDOD.Text
 
             fclsChildAddMarriage.Top = Top + 50
             fclsChildAddMarriage.Left = Left + 50
@@ -454,7 +454,7 @@ Partial Public Class Form1
             fclsChildAddOther.piRowOther = CInt(TextBoxCurrentRow.Text)
 
             fclsChildAddOther.TextBoxFocalDOB.Text = TextBoxDOB.Text
-            fclsChildAddOther.TextBoxFocalDOD.Text = TextBoxWhereDied.Text
+            fclsChildAddOther.TextBoxFocalDOD.Text = TextBoxDOD.Text
 
             fclsChildAddOther.Top = Top + 50
             fclsChildAddOther.Left = Left + 50

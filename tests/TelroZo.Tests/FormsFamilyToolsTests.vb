@@ -4,7 +4,7 @@ Imports TelroZo
 Public Class FormsFamilyToolsTests
 
     ''' <summary>Runs act on the first visible form that matches, once the caller has shown it.</summary>
-    Private Shared Function OnShown(match As Func(Of Form, Boolean), act As Action(Of Form)) As System.Windows.Forms.Timer
+    Friend Shared Function OnShown(match As Func(Of Form, Boolean), act As Action(Of Form)) As System.Windows.Forms.Timer
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
                                  Dim f As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso match(x))
