@@ -11,28 +11,21 @@ Public Class FormsInfoTests
 
     <Fact>
     Public Sub StartWindowShowsVersionAndLicenceAndStartsTheChecksThatTheSettingsAllow()
-        Dim cfgU As String = TestFamily.DataPath & "update.cfg", cfgM As String = TestFamily.DataPath & "message.cfg"
-        Try
-            Using ans As New MsgBoxAnswerer()
-                File.WriteAllText(cfgU, "Check=False")
-                File.Delete(cfgM)
-                Dim f = TestFamily.Open()
-                Dim s = Application.OpenForms.OfType(Of TelroZo.frmStart).Single()
-                Assert.Contains(Version, s.Label1.Text)
-                Assert.Contains("Free version", s.Label2.Text)
-                Assert.StartsWith("Unable to check", Check(f, "msMessage"))
-                Assert.Equal("", Check(f, "msLatest"))
-                File.Delete(cfgU)
-                File.WriteAllText(cfgM, "Last=99991231")
-                f = TestFamily.Open()
-                Assert.Equal("", Check(f, "msMessage"))
-                Assert.StartsWith("Unable to check", Check(f, "msLatest"))
-            End Using
-        Finally
-            File.Delete(cfgU)
-            File.Delete(cfgM)
-            TestFamily.Close()
-        End Try
+        Dim f = TestFamily.Open()
+        Dim s = Application.OpenForms.OfType(Of TelroZo.frmStart).Single()
+        Assert.Contains(Version, s.Label1.Text)
+        Assert.Contains("Free version", s.Label2.Text)
+        Assert.StartsWith("Unable to check", Check(f, "msLatest"))
+        Assert.StartsWith("Unable to check", Check(f, "msMessage"))
+        File.WriteAllText(TestFamily.DataPath & "update.cfg", "Check=False")
+        File.WriteAllText(TestFamily.DataPath & "message.cfg", "Last=99991231")
+        TestFamily.Close()
+        f = TelroZo.My.MyProject.Forms.Form1
+        f.Show()
+        Application.DoEvents()
+        Assert.Single(Application.OpenForms.OfType(Of TelroZo.frmStart))
+        Assert.Equal("", Check(f, "msLatest") & Check(f, "msMessage"))
+        TestFamily.Close()
     End Sub
 
     <Fact>

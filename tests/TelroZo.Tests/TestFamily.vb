@@ -67,6 +67,8 @@ Public Module TestFamily
         SaveLinkPersonSource()
         File.WriteAllText(gsFilePath & "xyft.cfg", "StartID=1" & vbCrLf & "Dataset=" & FamilyName & vbCrLf)
         giStartPerson = 0
+        ' The start window's update and message checks go to a closed port on this machine.
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
         Dim f As TelroZo.Form1 = TelroZo.My.MyProject.Forms.Form1
         f.Show()
         Application.DoEvents()
