@@ -32,14 +32,14 @@ Partial Class frmFindHelp
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox1.ReadOnly = True
         Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.TextBox1.Size = New System.Drawing.Size(416, 230)
+        Me.TextBox1.Size = New System.Drawing.Size(416, 250)
         Me.TextBox1.TabIndex = 1
         Me.TextBox1.TabStop = False
         '
         'btnClose
         '
         Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnClose.Location = New System.Drawing.Point(353, 250)
+        Me.btnClose.Location = New System.Drawing.Point(353, 270)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(75, 24)
         Me.btnClose.TabIndex = 0
@@ -51,7 +51,7 @@ Partial Class frmFindHelp
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnClose
-        Me.ClientSize = New System.Drawing.Size(440, 286)
+        Me.ClientSize = New System.Drawing.Size(440, 306)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.TextBox1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
