@@ -30,7 +30,6 @@ Public Class FormsOptionsTests
     <Fact>
     Public Sub DateFormatOkRebuildsViewWithYearAtChosenSide()
         Dim f = TestFamily.Open()
-        File.Delete(gsFilePath & "year.cfg")
         WhenShown("fYearFormat", Sub(d)
                                      CType(d, fYearFormat).RadioButton1.Checked = True
                                      CType(d, fYearFormat).btnCancel.PerformClick()
@@ -53,14 +52,12 @@ Public Class FormsOptionsTests
     <Fact>
     Public Sub TopmostOkSetsAndSavesIt()
         Dim f = TestFamily.Open()
-        SaveTopmost(False)
-        f.btnHome.PerformClick()
         WhenShown("fTopmost", Sub(d)
                                   CType(d, fTopmost).CheckBox1.Checked = True
                                   CType(d, fTopmost).btnCancel.PerformClick()
                               End Sub)
         f.TopmostToolStripMenuItem.PerformClick()
-        Assert.False(gbTopmost)
+        Assert.False(gbTopmost Or File.Exists(gsFilePath & "topmost.cfg"))
         Dim shown As Boolean = True
         WhenShown("fTopmost", Sub(d)
                                   shown = CType(d, fTopmost).CheckBox1.Checked
@@ -110,7 +107,6 @@ Public Class FormsOptionsTests
     <Fact>
     Public Sub MessageOkSavesNextCheckDate()
         Dim f = TestFamily.Open()
-        File.Delete(gsFilePath & "message.cfg")
         Dim m = TelroZo.My.MyProject.Forms
         Finish(f, "BackgroundWorker1", "msMessage", "2030-01-01 Hello")
         m.fCheckMessage.btnCancel.PerformClick()
@@ -136,9 +132,6 @@ Public Class FormsOptionsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         TestFamily.Close()
-        For Each s In {"year.cfg", "topmost.cfg", "update.cfg", "message.cfg"}
-            File.Delete(gsFilePath & s)
-        Next
         gbTopmost = False
         gbStartMaximized = False
         gbStartAncestralView = False
