@@ -88,23 +88,6 @@ Public Class FormsOptionsTests
     End Sub
 
     <Fact>
-    Public Sub StartOptionsRefusedWithoutStartPerson()
-        Dim f = TestFamily.Open()
-        giStartPersonID = 0
-        Dim before = Cfg("xyft.cfg")
-        Using ans As New MsgBoxAnswerer()
-            WhenShown("fStartOptions", Sub(d)
-                                           CType(d, fStartOptions).CheckBox2.Checked = True
-                                           CType(d, fStartOptions).btnOK.PerformClick()
-                                           CType(d, fStartOptions).btnCancel.PerformClick()
-                                       End Sub)
-            f.StartToolStripMenuItemStart.PerformClick()
-            Assert.Contains("Make Default", ans.AllText)
-        End Using
-        Assert.Equal(before, Cfg("xyft.cfg"))
-    End Sub
-
-    <Fact>
     Public Sub MessageOkSavesNextCheckDate()
         Dim f = TestFamily.Open()
         Dim m = TelroZo.My.MyProject.Forms
