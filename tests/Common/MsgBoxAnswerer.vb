@@ -8,6 +8,9 @@ Public NotInheritable Class MsgBoxAnswerer
     Public ReadOnly Texts As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Public DefaultAnswer As DialogResult = DialogResult.OK
+    ''' <summary>Answers a box only after it has stood this long (a watchdog beside a test's own answerer).</summary>
+    Public AfterMs As Integer = 0
+    Private ReadOnly seen As New Dictionary(Of Form, Date)
 
     Public Sub New(ParamArray answers() As DialogResult)
         For Each a As DialogResult In answers
@@ -26,6 +29,8 @@ Public NotInheritable Class MsgBoxAnswerer
     Private Sub tmrAnswer_Tick(sender As Object, e As EventArgs) Handles tmrAnswer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+            If Not seen.ContainsKey(f) Then seen(f) = Now
+            If (Now - seen(f)).TotalMilliseconds < AfterMs Then Continue For
             Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Texts.Add(f.Text & ": " & If(fld Is Nothing, "", CStr(fld.GetValue(f))))
             f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DefaultAnswer)

@@ -78,11 +78,14 @@ Public Module TestFamily
             Application.DoEvents()
             OpenMessages = ans.AllText
         End Using
+        ' Closes a message box that no answerer of the test closes, so that no run hangs on one.
+        Watchdog = New MsgBoxAnswerer() With {.AfterMs = 3000}
         Return f
     End Function
 
     ''' <summary>The message boxes shown while the window opened.</summary>
     Public OpenMessages As String
+    Private Watchdog As MsgBoxAnswerer
 
     ''' <summary>Closes every window the program opened and drops the main window's default instance.</summary>
     Public Sub Close()
@@ -92,6 +95,8 @@ Public Module TestFamily
             Next
         End Using
         TelroZo.My.MyProject.Forms.Form1 = Nothing
+        If Watchdog IsNot Nothing Then Watchdog.Dispose()
+        Watchdog = Nothing
         gbChanged = False
     End Sub
 
