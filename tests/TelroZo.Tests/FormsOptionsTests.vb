@@ -91,9 +91,10 @@ Public Class FormsOptionsTests
     Public Sub MessageOkSavesNextCheckDate()
         Dim f = TestFamily.Open()
         Dim m = TelroZo.My.MyProject.Forms
+        Dim before = File.ReadAllText(gsFilePath & "message.cfg")
         Finish(f, "BackgroundWorker1", "msMessage", "2030-01-01 Hello")
         m.fCheckMessage.btnCancel.PerformClick()
-        Assert.False(File.Exists(gsFilePath & "message.cfg"))
+        Assert.Equal(before, File.ReadAllText(gsFilePath & "message.cfg"))
         Finish(f, "BackgroundWorker1", "msMessage", "2030-01-01 Hello")
         Assert.Equal("2030-01-01 Hello", m.fCheckMessage.LabelText.Text)
         m.fCheckMessage.ComboBox1.Text = "Check again next week"

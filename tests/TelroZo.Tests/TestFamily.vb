@@ -60,8 +60,8 @@ Public Module TestFamily
         gArrOther = Table({"AssociationID", "LeftID", "RightID", "DateOfAssociation", "EndOfAssociation", "LeftNotes", "RightNotes", ""},
                           {"1", "3", "8", "1900", "", "partner in trade", "", ""})
         SaveOther()
-        Using bmp As New Drawing.Bitmap(8, 8)
-            bmp.Save(gsFamilyPath & "links\photo.jpg", Drawing.Imaging.ImageFormat.Jpeg)
+        Using bmp As New Drawing.Bitmap(8, 8), fs As FileStream = File.Create(gsFamilyPath & "links\photo.jpg")
+            bmp.Save(fs, Drawing.Imaging.ImageFormat.Jpeg)
         End Using
         gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "photo.jpg", "John at work", ""})
         SaveSource()
