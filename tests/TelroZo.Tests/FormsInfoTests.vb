@@ -11,21 +11,26 @@ Public Class FormsInfoTests
 
     <Fact>
     Public Sub StartWindowShowsVersionAndLicenceAndStartsTheChecksThatTheSettingsAllow()
-        Dim f = TestFamily.Open()
+        Dim f = TestFamily.Open(), proxy = Net.WebRequest.DefaultWebProxy
         Dim s = Application.OpenForms.OfType(Of TelroZo.frmStart).Single()
         Assert.Contains(Version, s.Label1.Text)
         Assert.Contains("Free version", s.Label2.Text)
-        Assert.StartsWith("Unable to check", Check(f, "msLatest"))
-        Assert.StartsWith("Unable to check", Check(f, "msMessage"))
-        File.WriteAllText(TestFamily.DataPath & "update.cfg", "Check=False")
-        File.WriteAllText(TestFamily.DataPath & "message.cfg", "Last=99991231")
-        TestFamily.Close()
-        f = TelroZo.My.MyProject.Forms.Form1
-        f.Show()
-        Application.DoEvents()
-        Assert.Single(Application.OpenForms.OfType(Of TelroZo.frmStart))
         Assert.Equal("", Check(f, "msLatest") & Check(f, "msMessage"))
         TestFamily.Close()
+        File.Delete(gsFilePath & "update.cfg")
+        File.Delete(gsFilePath & "message.cfg")
+        ' The checks go to a closed port on this machine.
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+        Try
+            f = TelroZo.My.MyProject.Forms.Form1
+            f.Show()
+            Application.DoEvents()
+            Assert.StartsWith("Unable to check", Check(f, "msLatest"))
+            Assert.StartsWith("Unable to check", Check(f, "msMessage"))
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+            TestFamily.Close()
+        End Try
     End Sub
 
     <Fact>

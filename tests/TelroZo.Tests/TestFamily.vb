@@ -72,8 +72,6 @@ Public Module TestFamily
         SaveUpdateVersion(False)
         SaveLastMessage("Never check again")
         giStartPerson = 0
-        ' The start window's update and message checks go to a closed port on this machine.
-        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
         Dim f As TelroZo.Form1 = TelroZo.My.MyProject.Forms.Form1
         Using ans As New MsgBoxAnswerer()
             f.Show()
