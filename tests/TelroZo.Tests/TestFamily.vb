@@ -63,7 +63,7 @@ Public Module TestFamily
         Using bmp As New Drawing.Bitmap(8, 8), fs As FileStream = File.Create(gsFamilyPath & "links\photo.jpg")
             bmp.Save(fs, Drawing.Imaging.ImageFormat.Jpeg)
         End Using
-        gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "photo.jpg", "John at work", ""})
+        gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "links\photo.jpg", "John at work", ""})
         SaveSource()
         gArrLinkPersonSource = Table({"PersonID", "SourceID", "Comment", ""}, {"3", "1", "taken in 1900", ""})
         SaveLinkPersonSource()
