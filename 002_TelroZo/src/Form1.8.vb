@@ -148,7 +148,7 @@ Partial Public Class Form1
             ' Display a file.
             If My.Computer.FileSystem.FileExists(fileToDisplay) Then
                 PictureBoxSource.SizeMode = PictureBoxSizeMode.Zoom
-                MySourceImage = New Bitmap(fileToDisplay)
+                MySourceImage = New Bitmap(Replace(fileToDisplay, "\", Path.DirectorySeparatorChar))
                 PictureBoxSource.Image = MySourceImage
                 PictureBoxSource.Tag = fileToDisplay
                 lblNoImage.Visible = False

@@ -4,13 +4,18 @@ Option Compare Text
 ''' </summary>
 Public Class frmOpenFile
 
+    Private Sub frmOpenFile_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Me.TopMost = gbTopmost
+        Populate("000normal000")
+    End Sub
+
     Private Sub ShowListedImage(ByVal fileToDisplay As String)
         Try
             Dim MyBitmap As Bitmap
             ' A missing file clears the preview instead of raising an error.
             If My.Computer.FileSystem.FileExists(fileToDisplay) = True Then
                 PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
-                MyBitmap = New System.Drawing.Bitmap(fileToDisplay)
+                MyBitmap = New System.Drawing.Bitmap(Replace(fileToDisplay, "\", IO.Path.DirectorySeparatorChar))
                 PictureBox1.Image = MyBitmap
             Else
                 PictureBox1.Image = Nothing
@@ -51,7 +56,7 @@ Public Class frmOpenFile
 
     Private Sub ListBox1_DoubleClick(sender As Object, e As EventArgs) Handles ListBox1.DoubleClick
         Dim sFile As String
-        If Microsoft.VisualBasic.Left(ListBox1.SelectedItem.ToString, 6) = "links/" Then
+        If Microsoft.VisualBasic.Left(ListBox1.SelectedItem.ToString, 6) = "links\" Then
             sFile = gsFamilyPath & ListBox1.SelectedItem.ToString
         Else
             sFile = ListBox1.SelectedItem.ToString
@@ -125,7 +130,6 @@ Public Class frmOpenFile
             Next
             If ListBox1.Items.Count > 0 Then
                 ListBox1.SelectedIndex = 0
-                ShowListedImage(ListBox1.Items(0).ToString)
             End If
         Catch ex As Exception
 
