@@ -338,7 +338,7 @@ Partial Public Class Form1
             DataGridViewSource.DefaultCellStyle.SelectionBackColor = Color.AntiqueWhite
             DataGridViewSource.ClearSelection()
 
-            DataGridViewSource.Rows(0).Selected = True 'always select the first of the 1 or more rows
+            DataGridViewSource.CurrentCell = DataGridViewSource.Rows(0).Cells(1) 'always select the first of the 1 or more rows
             DataGridRowMove(-1)
         End If
 

@@ -125,7 +125,7 @@ Partial Public Class Form1
                 MyImage.Dispose()
             End If
             ' Display a file.
-            Dim strLinkFolder As String = gsFamilyPath & "links\"
+            Dim strLinkFolder As String = Replace(gsFamilyPath & "links\", "\", Path.DirectorySeparatorChar)
             If My.Computer.FileSystem.FileExists(strLinkFolder & fileToDisplay) Then
                 PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
                 MyImage = New Bitmap(strLinkFolder & fileToDisplay)

@@ -25,7 +25,7 @@ Public Class fAscendants
         If Not MyImage Is Nothing Then
             MyImage.Dispose()
         End If
-        Dim sPath As String = gsFamilyPath & "links\"
+        Dim sPath As String = Replace(gsFamilyPath & "links\", "\", IO.Path.DirectorySeparatorChar)
 
         If My.Computer.FileSystem.FileExists(sPath & fileToDisplay) Then
             PictureBox1.SizeMode = PictureBoxSizeMode.Zoom

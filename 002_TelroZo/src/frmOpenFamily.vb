@@ -44,11 +44,11 @@ Public Class frmOpenFamily
             For i = 0 To FilesCol.Count - 1
 
                 'find the path itself without the file name
-                folder = aLinks(i).Substring(0, aLinks(i).LastIndexOf("\"))
+                folder = aLinks(i).Substring(0, aLinks(i).LastIndexOf(IO.Path.DirectorySeparatorChar))
 
                 ' Option Compare Text makes this test case-insensitive. Files directly in families
                 ' are skipped, so only subfolders are listed.
-                If Microsoft.VisualBasic.Right(folder, 9) = "\families" Then
+                If Microsoft.VisualBasic.Right(folder, 9) = IO.Path.DirectorySeparatorChar & "families" Then
                     Continue For
                 Else
                     ' make sure the folder is different from the last one added
@@ -77,7 +77,7 @@ Public Class frmOpenFamily
         Try
             ' "...\families\Smith" becomes "Smith". With nothing selected, SelectedItem is
             ' Nothing, which raises error 91 in the handler.
-            Dim sFolder As String = ListBox1.SelectedItem.ToString.Substring(ListBox1.SelectedItem.ToString.LastIndexOf("\") + 1)
+            Dim sFolder As String = ListBox1.SelectedItem.ToString.Substring(ListBox1.SelectedItem.ToString.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
             If sFolder <> "" Then
                 Form1.ToolStripCboNames.Text = sFolder
