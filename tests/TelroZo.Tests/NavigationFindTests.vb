@@ -250,7 +250,7 @@ Public Class NavigationFindTests
         f.TextBoxFindSource.Text = "WORK"
         f.btnFindSource.PerformClick()
         Dim o As frmOpenFile = Application.OpenForms.OfType(Of frmOpenFile)().Single()
-        Assert.Equal({"photo.jpg"}, o.ListBox1.Items.Cast(Of String)().ToArray())
+        Assert.Equal({"links\photo.jpg"}, o.ListBox1.Items.Cast(Of String)().ToArray())
         Assert.Equal("John at work", o.TextBox1.Text)
         Assert.Equal({"John Smith"}, Found())
     End Sub
