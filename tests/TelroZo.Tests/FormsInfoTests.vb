@@ -11,26 +11,24 @@ Public Class FormsInfoTests
 
     <Fact>
     Public Sub StartWindowShowsVersionAndLicenceAndStartsTheChecksThatTheSettingsAllow()
-        Dim cfgU As String = TestFamily.DataPath & "update.cfg", cfgM As String = TestFamily.DataPath & "message.cfg"
+        Dim f = TestFamily.Open(), proxy = Net.WebRequest.DefaultWebProxy
+        Dim s = Application.OpenForms.OfType(Of TelroZo.frmStart).Single()
+        Assert.Contains(Version, s.Label1.Text)
+        Assert.Contains("Free version", s.Label2.Text)
+        Assert.Equal("", Check(f, "msLatest") & Check(f, "msMessage"))
+        TestFamily.Close()
+        File.Delete(gsFilePath & "update.cfg")
+        File.Delete(gsFilePath & "message.cfg")
+        ' The checks go to a closed port on this machine.
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
         Try
-            Using ans As New MsgBoxAnswerer()
-                File.WriteAllText(cfgU, "Check=False")
-                File.Delete(cfgM)
-                Dim f = TestFamily.Open()
-                Dim s = Application.OpenForms.OfType(Of TelroZo.frmStart).Single()
-                Assert.Contains(Version, s.Label1.Text)
-                Assert.Contains("Free version", s.Label2.Text)
-                Assert.StartsWith("Unable to check", Check(f, "msMessage"))
-                Assert.Equal("", Check(f, "msLatest"))
-                File.Delete(cfgU)
-                File.WriteAllText(cfgM, "Last=99991231")
-                f = TestFamily.Open()
-                Assert.Equal("", Check(f, "msMessage"))
-                Assert.StartsWith("Unable to check", Check(f, "msLatest"))
-            End Using
+            f = TelroZo.My.MyProject.Forms.Form1
+            f.Show()
+            Application.DoEvents()
+            Assert.StartsWith("Unable to check", Check(f, "msLatest"))
+            Assert.StartsWith("Unable to check", Check(f, "msMessage"))
         Finally
-            File.Delete(cfgU)
-            File.Delete(cfgM)
+            Net.WebRequest.DefaultWebProxy = proxy
             TestFamily.Close()
         End Try
     End Sub

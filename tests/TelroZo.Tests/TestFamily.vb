@@ -60,10 +60,10 @@ Public Module TestFamily
         gArrOther = Table({"AssociationID", "LeftID", "RightID", "DateOfAssociation", "EndOfAssociation", "LeftNotes", "RightNotes", ""},
                           {"1", "3", "8", "1900", "", "partner in trade", "", ""})
         SaveOther()
-        Using bmp As New Drawing.Bitmap(8, 8)
-            bmp.Save(gsFamilyPath & "links\photo.jpg", Drawing.Imaging.ImageFormat.Jpeg)
+        Using bmp As New Drawing.Bitmap(8, 8), fs As FileStream = File.Create(gsFamilyPath & "links\photo.jpg")
+            bmp.Save(fs, Drawing.Imaging.ImageFormat.Jpeg)
         End Using
-        gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "photo.jpg", "John at work", ""})
+        gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "links\photo.jpg", "John at work", ""})
         SaveSource()
         gArrLinkPersonSource = Table({"PersonID", "SourceID", "Comment", ""}, {"3", "1", "taken in 1900", ""})
         SaveLinkPersonSource()
@@ -78,11 +78,14 @@ Public Module TestFamily
             Application.DoEvents()
             OpenMessages = ans.AllText
         End Using
+        ' Closes a message box that no answerer of the test closes, so that no run hangs on one.
+        Watchdog = New MsgBoxAnswerer() With {.AfterMs = 3000}
         Return f
     End Function
 
     ''' <summary>The message boxes shown while the window opened.</summary>
     Public OpenMessages As String
+    Private Watchdog As MsgBoxAnswerer
 
     ''' <summary>Closes every window the program opened and drops the main window's default instance.</summary>
     Public Sub Close()
@@ -92,6 +95,8 @@ Public Module TestFamily
             Next
         End Using
         TelroZo.My.MyProject.Forms.Form1 = Nothing
+        If Watchdog IsNot Nothing Then Watchdog.Dispose()
+        Watchdog = Nothing
         gbChanged = False
     End Sub
 
