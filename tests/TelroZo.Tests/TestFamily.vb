@@ -60,25 +60,43 @@ Public Module TestFamily
         gArrOther = Table({"AssociationID", "LeftID", "RightID", "DateOfAssociation", "EndOfAssociation", "LeftNotes", "RightNotes", ""},
                           {"1", "3", "8", "1900", "", "partner in trade", "", ""})
         SaveOther()
-        File.WriteAllBytes(gsFamilyPath & "links\photo.jpg", New Byte() {})
-        gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "photo.jpg", "John at work", ""})
+        Using bmp As New Drawing.Bitmap(8, 8), fs As FileStream = File.Create(gsFamilyPath & "links\photo.jpg")
+            bmp.Save(fs, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        gArrSource = Table({"ID", "SourcePath", "Text", ""}, {"1", "links\photo.jpg", "John at work", ""})
         SaveSource()
         gArrLinkPersonSource = Table({"PersonID", "SourceID", "Comment", ""}, {"3", "1", "taken in 1900", ""})
         SaveLinkPersonSource()
         File.WriteAllText(gsFilePath & "xyft.cfg", "StartID=1" & vbCrLf & "Dataset=" & FamilyName & vbCrLf)
+        ' No start-up check of the update server.
+        SaveUpdateVersion(False)
+        SaveLastMessage("Never check again")
         giStartPerson = 0
         Dim f As TelroZo.Form1 = TelroZo.My.MyProject.Forms.Form1
-        f.Show()
-        Application.DoEvents()
+        Using ans As New MsgBoxAnswerer()
+            f.Show()
+            Application.DoEvents()
+            OpenMessages = ans.AllText
+        End Using
+        ' Closes a message box that no answerer of the test closes, so that no run hangs on one.
+        Watchdog = New MsgBoxAnswerer() With {.AfterMs = 3000}
         Return f
     End Function
 
+    ''' <summary>The message boxes shown while the window opened.</summary>
+    Public OpenMessages As String
+    Private Watchdog As MsgBoxAnswerer
+
     ''' <summary>Closes every window the program opened and drops the main window's default instance.</summary>
     Public Sub Close()
-        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If frm.GetType().Assembly Is GetType(TelroZo.Form1).Assembly Then frm.Dispose()
-        Next
+        Using ans As New MsgBoxAnswerer()
+            For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If frm.GetType().Assembly Is GetType(TelroZo.Form1).Assembly Then frm.Dispose()
+            Next
+        End Using
         TelroZo.My.MyProject.Forms.Form1 = Nothing
+        If Watchdog IsNot Nothing Then Watchdog.Dispose()
+        Watchdog = Nothing
         gbChanged = False
     End Sub
 
