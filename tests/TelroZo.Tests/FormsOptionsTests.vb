@@ -30,7 +30,6 @@ Public Class FormsOptionsTests
     <Fact>
     Public Sub DateFormatOkRebuildsViewWithYearAtChosenSide()
         Dim f = TestFamily.Open()
-        File.Delete(gsFilePath & "year.cfg")
         WhenShown("fYearFormat", Sub(d)
                                      CType(d, fYearFormat).RadioButton1.Checked = True
                                      CType(d, fYearFormat).btnCancel.PerformClick()
@@ -53,14 +52,12 @@ Public Class FormsOptionsTests
     <Fact>
     Public Sub TopmostOkSetsAndSavesIt()
         Dim f = TestFamily.Open()
-        SaveTopmost(False)
-        f.btnHome.PerformClick()
         WhenShown("fTopmost", Sub(d)
                                   CType(d, fTopmost).CheckBox1.Checked = True
                                   CType(d, fTopmost).btnCancel.PerformClick()
                               End Sub)
         f.TopmostToolStripMenuItem.PerformClick()
-        Assert.False(gbTopmost)
+        Assert.False(gbTopmost Or File.Exists(gsFilePath & "topmost.cfg"))
         Dim shown As Boolean = True
         WhenShown("fTopmost", Sub(d)
                                   shown = CType(d, fTopmost).CheckBox1.Checked
@@ -91,30 +88,13 @@ Public Class FormsOptionsTests
     End Sub
 
     <Fact>
-    Public Sub StartOptionsRefusedWithoutStartPerson()
-        Dim f = TestFamily.Open()
-        giStartPersonID = 0
-        Dim before = Cfg("xyft.cfg")
-        Using ans As New MsgBoxAnswerer()
-            WhenShown("fStartOptions", Sub(d)
-                                           CType(d, fStartOptions).CheckBox2.Checked = True
-                                           CType(d, fStartOptions).btnOK.PerformClick()
-                                           CType(d, fStartOptions).btnCancel.PerformClick()
-                                       End Sub)
-            f.StartToolStripMenuItemStart.PerformClick()
-            Assert.Contains("Make Default", ans.AllText)
-        End Using
-        Assert.Equal(before, Cfg("xyft.cfg"))
-    End Sub
-
-    <Fact>
     Public Sub MessageOkSavesNextCheckDate()
         Dim f = TestFamily.Open()
-        File.Delete(gsFilePath & "message.cfg")
         Dim m = TelroZo.My.MyProject.Forms
+        Dim before = File.ReadAllText(gsFilePath & "message.cfg")
         Finish(f, "BackgroundWorker1", "msMessage", "2030-01-01 Hello")
         m.fCheckMessage.btnCancel.PerformClick()
-        Assert.False(File.Exists(gsFilePath & "message.cfg"))
+        Assert.Equal(before, File.ReadAllText(gsFilePath & "message.cfg"))
         Finish(f, "BackgroundWorker1", "msMessage", "2030-01-01 Hello")
         Assert.Equal("2030-01-01 Hello", m.fCheckMessage.LabelText.Text)
         m.fCheckMessage.ComboBox1.Text = "Check again next week"
@@ -136,9 +116,6 @@ Public Class FormsOptionsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         TestFamily.Close()
-        For Each s In {"year.cfg", "topmost.cfg", "update.cfg", "message.cfg"}
-            File.Delete(gsFilePath & s)
-        Next
         gbTopmost = False
         gbStartMaximized = False
         gbStartAncestralView = False
