@@ -98,6 +98,7 @@ Public Module TestFamily
         If Watchdog IsNot Nothing Then Watchdog.Dispose()
         Watchdog = Nothing
         gbChanged = False
+        gbSourceChanged = False
     End Sub
 
     ''' <summary>A table of the program's layout: one record per column, fields down the rows.</summary>
