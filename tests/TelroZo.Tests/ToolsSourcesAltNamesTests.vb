@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' The main window's Tools and Help menus, Sources and AltNames tabs, each run as the window runs it.
+' The main window's Tools and Help menus, Online, Sources and AltNames tabs, each run as the window runs it.
 ' Opening a file goes through Process.Start: a small script stands in for the file and records that it ran.
 Public Class ToolsSourcesAltNamesTests
     Implements IDisposable
@@ -184,6 +184,20 @@ Public Class ToolsSourcesAltNamesTests
             Main.OnlineHelpToolStripMenuItem.PerformClick()
             Assert.Single(ans.Texts)
         End Using
+    End Sub
+
+    ' ---- Online tab ----
+
+    <Fact>
+    Public Sub OnlineUploadsAndSeeMyOnlineAreRefusedWithoutAKeyCode()
+        Using ans As New MsgBoxAnswerer()
+            Main.TabControl1.SelectedTab = Main.TabPage5
+            Main.btnUploadFiles.PerformClick()
+            Main.btnUploadMedia.PerformClick()
+            Main.btnSeeWebFolder.PerformClick()
+            Assert.Equal(3, ans.Texts.Where(Function(t) t.Contains("You must have a Key Code")).Count())
+        End Using
+        Assert.False(File.Exists(gsFilePath & "upload\upload.me"))
     End Sub
 
     ' ---- Sources tab ----
