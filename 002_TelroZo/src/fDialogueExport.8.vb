@@ -357,12 +357,6 @@ Partial Public Class fDialogueExport
         SelectTextColorWho(lblIDCluster, True)
     End Sub
 
-    Private Sub ComboBoxIDClusterSize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxIDClusterSize.TextChanged
-        If ComboBoxIDClusterSize.Focused AndAlso Not IsNumeric(ComboBoxIDClusterSize.Text) Then
-            MsgBox("This is not a number.", MsgBoxStyle.Information, "Checking")
-        End If
-    End Sub
-
     Private Sub btnGoPro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGoPro.Click
         Contribute()
     End Sub

@@ -1,6 +1,6 @@
 ' The Print tab's dialog (fDialogueExport) on the test family: each output is written into
-' my_files\ with the people in place. browser.cfg names Firefox, and a stand-in "firefox" (and
-' "xdg-open") first on PATH only notes what it was asked to open.
+' my_files\ with the people in place. browser.cfg names Firefox, and a stand-in "firefox" first
+' on PATH only notes what it was asked to open.
 Public Class ExportTests
     Implements IDisposable
     Private Shared ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "exporttests-opened.txt")
@@ -8,10 +8,8 @@ Public Class ExportTests
     Shared Sub New()
         Dim d As String = Path.Combine(Path.GetTempPath(), "exporttests-bin")
         Directory.CreateDirectory(d)
-        For Each s As String In {"firefox", "xdg-open"}
-            File.WriteAllText(Path.Combine(d, s), "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" >> '" & Opened & "'" & vbLf)
-            Diagnostics.Process.Start("chmod", "+x " & Path.Combine(d, s)).WaitForExit()
-        Next
+        File.WriteAllText(Path.Combine(d, "firefox"), "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" >> '" & Opened & "'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & Path.Combine(d, "firefox")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", d & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
@@ -148,18 +146,6 @@ Public Class ExportTests
             InPrintDialog(f, Sub(d) r = String.Join(",", d.chkLandscape.Checked, d.TextBoxWidth.Text, d.TextBoxWidthInches.Text, d.ComboBoxDirection.Text,
                                                      d.ComboBoxGenBefore.Text, d.CheckBoxShowDates.Checked, d.btnColorMale.BackColor.B, d.lblIDCluster.ForeColor.B, d.ComboBoxIDClusterSize.Text))
             Assert.Equal("True,420,16.54,Right to Left,4,True,3,6,12", r)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub IDClusterSizeTakesOnlyNumbers()
-        Using ans As New MsgBoxAnswerer()
-            InPrintDialog(OpenOn(3), Sub(d)
-                                 d.ComboBoxIDClusterSize.Visible = True
-                                 d.ComboBoxIDClusterSize.Focus()
-                                 d.ComboBoxIDClusterSize.Text = "x"
-                             End Sub)
-            Assert.Contains("This is not a number.", ans.AllText)
         End Using
     End Sub
 End Class
