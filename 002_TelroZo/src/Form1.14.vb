@@ -230,7 +230,7 @@ Partial Public Class Form1
 
             ' InputBox returns an empty string on Cancel, so nothing is exported.
             If Len(sName) <> 0 Then
-                If CheckBeforeExport(sName & ".xyx") Then
+                If CheckBeforeExport(sName & "_zipped.xyx") Then
 
                     Me.Cursor = Cursors.WaitCursor
                     ' The empty lock is removed before zipping the family folder and recreated

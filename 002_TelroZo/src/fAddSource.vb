@@ -21,7 +21,7 @@ Public Class fAddSource
             If sExt = ".jpg" Or sExt = ".gif" Or sExt = ".jpeg" Then
                 My.Computer.FileSystem.CopyFile(PictureBox1.Tag, sFile & sExt, True)
             Else
-                PictureBox1.Image.Save(sFile & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                PictureBox1.Image.Save(Replace(sFile & ".jpg", "\", IO.Path.DirectorySeparatorChar), System.Drawing.Imaging.ImageFormat.Jpeg)
             End If
             CloseAndShowPerson()
         Catch ex As Exception

@@ -357,6 +357,15 @@ Partial Public Class fDialogueExport
         SelectTextColorWho(lblIDCluster, True)
     End Sub
 
+    Private Sub ComboBoxIDClusterSize_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxIDClusterSize.TextChanged
+        ' As the size boxes: only typing by the user is checked; the export reads the size from the box.
+        If ComboBoxIDClusterSize.Focused Then
+            If Not IsNumeric(ComboBoxIDClusterSize.Text) Then
+                MsgBox("This is not a number.", MsgBoxStyle.Information, "Checking")
+            End If
+        End If
+    End Sub
+
     Private Sub btnGoPro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGoPro.Click
         Contribute()
     End Sub

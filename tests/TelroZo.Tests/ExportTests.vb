@@ -148,4 +148,16 @@ Public Class ExportTests
             Assert.Equal("True,420,16.54,Right to Left,4,True,3,6,12", r)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub IDClusterSizeTakesOnlyNumbers()
+        Using ans As New MsgBoxAnswerer()
+            InPrintDialog(OpenOn(3), Sub(d)
+                                 d.ComboBoxIDClusterSize.Visible = True
+                                 d.ComboBoxIDClusterSize.Focus()
+                                 d.ComboBoxIDClusterSize.Text = "x"
+                             End Sub)
+            Assert.Contains("This is not a number.", ans.AllText)
+        End Using
+    End Sub
 End Class

@@ -95,6 +95,27 @@ Public Class FormsFamilyToolsTests
     End Sub
 
     <Fact>
+    Public Sub ExportAsksBeforeReplacingAnEarlierExport()
+        Dim f As Form1 = TestFamily.Open()
+        Try
+            Dim sFile As String = gsFamilyPath & "my_files\exp_zipped.xyx"
+            File.WriteAllText(sFile, "earlier")
+            Using ans As New MsgBoxAnswerer(DialogResult.No)
+                OnShown(Function(x) x.Text = "Export as XYXchange File",
+                        Sub(x)
+                            x.Controls.OfType(Of TextBox)().First().Text = "exp"
+                            x.DialogResult = DialogResult.OK
+                        End Sub)
+                f.ExportXYXchangeToolStripMenuItem.PerformClick()
+                Assert.Contains("Do you want replace the existing file?", ans.AllText)
+            End Using
+            Assert.Equal("earlier", File.ReadAllText(sFile))
+        Finally
+            TestFamily.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ImportRefusesAnEmptyOrTakenName()
         Dim f As Form1 = TestFamily.Open()
         Dim bStillOpen As Boolean

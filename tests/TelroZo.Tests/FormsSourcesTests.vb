@@ -90,11 +90,19 @@ Public Class FormsSourcesTests
         Dim sFile As String = NewFile("portrait.jpg")
         Dim a As fAddSource = AddSource(sFile, False)
         Assert.False(a.btnSave.Visible)
-        ' Under Mono the main window can't yet load a picture from its backslash path, and says so.
-        Using New MsgBoxAnswerer()
-            Click(a.btnSaveAsID)
-        End Using
+        Click(a.btnSaveAsID)
         Assert.Equal(File.ReadAllBytes(sFile), File.ReadAllBytes(gsFamilyPath & "links\George Smith id1.jpg"))
+    End Sub
+
+    <Fact>
+    Public Sub DefaultPictureFromAPngIsSavedAsJpgAndShown()
+        Dim sFile As String = Path.Combine(Application.StartupPath, "portrait.png")
+        Using b As New System.Drawing.Bitmap(8, 8)
+            b.Save(sFile, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Click(AddSource(sFile, False).btnSaveAsID)
+        Assert.True(File.Exists(gsFamilyPath & "links\George Smith id1.jpg"))
+        Assert.NotNull(Main.PictureBox1.Image)
     End Sub
 
     <Fact>
