@@ -48,6 +48,16 @@ Public Class FormsFamilyToolsTests
         End Try
     End Sub
 
+    ''' <summary>File > Export XYXchange, answering the name question with sName.</summary>
+    Private Shared Sub ExportAs(f As Form1, sName As String)
+        OnShown(Function(x) x.Text = "Export as XYXchange File",
+                Sub(x)
+                    x.Controls.OfType(Of TextBox)().First().Text = sName
+                    x.DialogResult = DialogResult.OK
+                End Sub)
+        f.ExportXYXchangeToolStripMenuItem.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub ImportTakesInWhatExportWroteAsANewFamily()
         Dim f As Form1 = TestFamily.Open()
@@ -55,12 +65,7 @@ Public Class FormsFamilyToolsTests
         Dim sNew As String = gsFilePath & "families\TestFamCopy\"
         Try
             Using ans As New MsgBoxAnswerer()
-                OnShown(Function(x) x.Text = "Export as XYXchange File",
-                        Sub(x)
-                            x.Controls.OfType(Of TextBox)().First().Text = "exp"
-                            x.DialogResult = DialogResult.OK
-                        End Sub)
-                f.ExportXYXchangeToolStripMenuItem.PerformClick()
+                ExportAs(f, "exp")
                 ' A free copy may import up to three families in all.
                 For Each sName As String In {"TestFamCopy", "TestFamCopy2"}
                     OnShown(Function(x) TypeOf x Is fImportXYX,
@@ -101,12 +106,7 @@ Public Class FormsFamilyToolsTests
             Dim sFile As String = gsFamilyPath & "my_files\exp_zipped.xyx"
             File.WriteAllText(sFile, "earlier")
             Using ans As New MsgBoxAnswerer(DialogResult.No)
-                OnShown(Function(x) x.Text = "Export as XYXchange File",
-                        Sub(x)
-                            x.Controls.OfType(Of TextBox)().First().Text = "exp"
-                            x.DialogResult = DialogResult.OK
-                        End Sub)
-                f.ExportXYXchangeToolStripMenuItem.PerformClick()
+                ExportAs(f, "exp")
                 Assert.Contains("Do you want replace the existing file?", ans.AllText)
             End Using
             Assert.Equal("earlier", File.ReadAllText(sFile))
