@@ -375,7 +375,7 @@ Partial Public Class Form1
         Try
             ' Selection changes are ignored until gbLoaded is set.
             If gbLoaded = False Then Exit Sub
-            If gbChanged = True Then
+            If gbChanged = True Or gbSourceChanged = True Then
                 MsgBox("You cannot carry on until your changes have been saved or canceled.", vbOKOnly, "XY Family Tree")
                 Exit Sub
             End If
