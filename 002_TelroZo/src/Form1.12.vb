@@ -139,6 +139,8 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             MsgBox(Err.Description, MsgBoxStyle.OKOnly, "XY Family Tree")
+        Finally
+            Me.Cursor = Cursors.Arrow
         End Try
     End Sub
     Private Sub ToolStripMenuItemRename_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemRename.Click
@@ -392,6 +394,10 @@ Partial Public Class Form1
             Process.Start("http://genealogy-hub.example/uploaddata.php")
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            ProgressBar1.Visible = False
+            btnStop.Visible = False
+            Me.Cursor = Cursors.Arrow
         End Try
 
     End Sub
@@ -474,7 +480,7 @@ Partial Public Class Form1
             ' before saving.
             sLink = InputBox("Please put the name of your XY Family Tree" & vbCrLf & "web folder in the box below." & vbCrLf & _
             "If you do not have a folder please register at" & vbCrLf & "genealogy-hub.example", "Your XY Family Tree web folder", sLink)
-            SaveUserFolder(LCase(sLink))
+            If Len(sLink) Then SaveUserFolder(LCase(sLink))
         Catch ex As Exception
             MsgBox(Err.Description)
         End Try
