@@ -448,7 +448,7 @@ Partial Public Class Form1
                     "<br><br>The Maps feature could be used to show where people are born, where they lived and where they died. The problem is that, in many cases, you would need to guess a precise map point for each of these and online mapping can be difficult to use. Also, XY Family Tree has no control over the way external online mapping services may change. If there is enough demand I might take this forward otherwise it might be dropped from future versions."
                 lStart = InStr(TextBoxPrivateNotes.Text, "<xymap>", vbTextCompare)
                 lEnd = InStr(TextBoxPrivateNotes.Text, "</xymap>", vbTextCompare)
-                If lStart > 0 Then
+                If lStart > 0 And lEnd >= lStart + 7 Then
                     sMap = Mid(TextBoxPrivateNotes.Text, lStart + 7, lEnd - lStart - 7)
                 End If
                 ' Navigating to a blank page and pumping messages gives the control a Document
@@ -513,9 +513,11 @@ Partial Public Class Form1
             ' set flag to say we're not double-clicking
             mbDoubleClicked = False
             ' save the row that's clicked
-            iClickedRow = DataGridViewSource.CurrentRow.Index
-            'Populate textbox with Row Index
-            TextBoxDataGridViewSourceRow.Text = DataGridViewSource.CurrentRow.Index.ToString
+            If Not DataGridViewSource.CurrentRow Is Nothing Then
+                iClickedRow = DataGridViewSource.CurrentRow.Index
+                'Populate textbox with Row Index
+                TextBoxDataGridViewSourceRow.Text = DataGridViewSource.CurrentRow.Index.ToString
+            End If
             ' MouseClick fires before MouseDoubleClick, so a double-click still runs the
             ' single-click handling first, and only afterwards sets mbDoubleClicked.
             OneClickDataGridViewSource()
