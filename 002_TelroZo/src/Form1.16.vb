@@ -47,6 +47,7 @@ Partial Public Class Form1
                 If sTmp.ShowDialog = Windows.Forms.DialogResult.OK Then
                     WhichPartOfName = sTmp.sPartOfName
                 End If
+                sTmp.Dispose()
             Else
                 ' A single word needs no choice and is returned without showing the dialog.
                 WhichPartOfName = sSplit(0)
@@ -142,6 +143,7 @@ Partial Public Class Form1
 
                     ElseIf iGroupNumber = 0 And iPossGroupNumber <> 0 Then
                         ' Name to add exists but with no Given
+                        If sPossibleName = "" Then Exit Sub
                         iNewGroupNumber = garrNamesGiven.GetUpperBound(1) + 1
                         ReDim Preserve garrNamesGiven(1, iNewGroupNumber)
                         garrNamesGiven(0, iNewGroupNumber) = CStr(iPossGroupNumber)
@@ -161,6 +163,7 @@ Partial Public Class Form1
 
                     Else
                         ' Neither is known so assign new group number and group
+                        If sPossibleName = "" Then Exit Sub
                         iGroupNumber = GetHighestNameGroupNumber(sFile) + 1
                         ' This Else is reached only when both lookups gave 0. sPossibleName was
                         ' computed above, because the group box read "0" or gave 0.
@@ -242,6 +245,7 @@ Partial Public Class Form1
 
                     ElseIf iGroupNumber = 0 And iPossGroupNumber <> 0 Then
                         ' Name to add exists but with no Family
+                        If sPossibleName = "" Then Exit Sub
                         iNewGroupNumber = garrNamesFamily.GetUpperBound(1) + 1
                         ReDim Preserve garrNamesFamily(1, iNewGroupNumber)
                         garrNamesFamily(0, iNewGroupNumber) = CStr(iPossGroupNumber)
@@ -258,6 +262,7 @@ Partial Public Class Form1
 
                     Else
                         ' Neither is known so assign new group number and group
+                        If sPossibleName = "" Then Exit Sub
                         iGroupNumber = GetHighestNameGroupNumber(sFile) + 1
                         ' Reached only when both lookups gave 0.
                         iNewGroupNumber = garrNamesFamily.GetUpperBound(1) + 1
