@@ -59,9 +59,9 @@ Partial Public Class Form1
                     sLine = LineInput(iFile)
                     ' Option Compare Text makes this match in any letter case.
                     If InStr(sLine, "filepath=", CompareMethod.Text) <> 0 Then
-                        ' Mid from 10 skips exactly the nine characters of "filepath=", so the
-                        ' value is read correctly only when the key starts the line.
-                        gsFilePath = Mid(sLine, 10) & "\"
+                        ' Mid skips past the nine characters of "filepath=" wherever the key
+                        ' starts on the line.
+                        gsFilePath = Mid(sLine, InStr(sLine, "filepath=", CompareMethod.Text) + 9) & "\"
                     End If
                 Loop
                 FileClose(iFile)
