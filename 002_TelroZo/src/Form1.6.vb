@@ -38,8 +38,8 @@ Partial Public Class Form1
             Me.TextBoxDataGridViewSourceRow.Text = 0 'set the gridview row to 0
 
             ' An index past the end appends one blank row with the next free ID, for example 42
-            ' when the highest is 41. This happens before the unsaved-changes check below.
-            If i > UBound(gArrPerson, 2) Then
+            ' when the highest is 41. Nothing is appended while there are unsaved changes.
+            If i > UBound(gArrPerson, 2) And gbChanged = False And gbSourceChanged = False Then
                 'clear the array.
                 iRow = UBound(gArrPerson, 2)
                 iRow = iRow + 1
