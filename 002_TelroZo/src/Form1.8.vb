@@ -137,6 +137,8 @@ Partial Public Class Form1
                 PictureBox1.Tag = ""
             End If
         Catch ex As Exception
+            PictureBox1.Image = Nothing
+            PictureBox1.Tag = ""
             MsgBox("There is something wrong with the picture: " & fileToDisplay, , "XY Family Tree")
         End Try
     End Sub
