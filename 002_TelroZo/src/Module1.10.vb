@@ -20,9 +20,6 @@ Partial Module Module1
     End Function
 End Module
 Module ModuleWeb
-    Private WithEvents HandleError As BackgroundWorker
-    Private s1 As String, s2 As String
-    Private l3 As Long
 
     Public Function IsLatestVersion() As String
         Dim sDummy As String = "Unable to check latest version", myX As Object 'XMLHTTP Object
@@ -129,16 +126,13 @@ Module ModuleWeb
     End Function
 
     ''' <summary>
-    ''' Arguments are passed through module fields that the worker reads when it runs. Each call
-    ''' replaces them and starts a new worker.
+    ''' Each call hands its arguments to a new worker and starts it.
     ''' </summary>
     Public Sub SendError(ByVal s1a As String, ByVal s2a As String, ByVal l3a As Long)
         Try
-            s1 = s1a
-            s2 = s2a
-            l3 = l3a
-            HandleError = New BackgroundWorker
-            HandleError.RunWorkerAsync()
+            Dim bwError As New BackgroundWorker
+            AddHandler bwError.DoWork, AddressOf HandleError_DoWork
+            bwError.RunWorkerAsync(New Object() {s1a, s2a, l3a})
             ' do the web part in the background
         Catch ex As Exception
             MsgBox(Err.Description)
@@ -149,13 +143,14 @@ Module ModuleWeb
     ''' Runs on a worker thread, so the synchronous request does not block the UI. The reply is not
     ''' used.
     ''' </summary>
-    Private Sub HandleError_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles HandleError.DoWork
+    Private Sub HandleError_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         Dim myX As Object, strVersionsA As String, strError As String, strUser As String, sUrl As String, sFinal As String
         Try
             strVersionsA = My.Application.Info.Version.ToString
             strError = ""
             ' The whole report is encoded once so it fits in the single err query parameter.
-            strError = "ver: " & strVersionsA & " name: " & s1 & " errnum: " & Str(l3) & " errdesc: " & s2
+            Dim oArgs() As Object = e.Argument
+            strError = "ver: " & strVersionsA & " name: " & oArgs(0) & " errnum: " & Str(oArgs(2)) & " errdesc: " & oArgs(1)
             strError = HttpUtility.UrlEncode(strError)
             myX = CreateObject("Microsoft.XMLHTTP")
             strUser = HttpUtility.UrlEncode("not used")
