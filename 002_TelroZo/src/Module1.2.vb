@@ -492,11 +492,11 @@ Partial Module Module1
                 ' Photo names are field 4, a space, field 2, " id" and field 0. For example, "X",
                 ' "Y" and "12" give "X Y id12.jpg" under links\.
                 strPersonIDName = gArrPerson(4, iPerson) & " " & gArrPerson(2, iPerson) & " id" & gArrPerson(0, iPerson)
-                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & strPersonIDName & ".jpg") Then My.Computer.FileSystem.CopyFile(strOldPath & "links\" & strPersonIDName & ".jpg", gsFamilyPath & "links\" & strPersonIDName & ".jpg")
+                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & strPersonIDName & ".jpg") AndAlso Not My.Computer.FileSystem.FileExists(gsFamilyPath & "links\" & strPersonIDName & ".jpg") Then My.Computer.FileSystem.CopyFile(strOldPath & "links\" & strPersonIDName & ".jpg", gsFamilyPath & "links\" & strPersonIDName & ".jpg")
 
-                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & strPersonIDName & ".jpeg") Then My.Computer.FileSystem.CopyFile(strOldPath & "links\" & strPersonIDName & ".jpeg", gsFamilyPath & "links\" & strPersonIDName & ".jpeg")
+                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & strPersonIDName & ".jpeg") AndAlso Not My.Computer.FileSystem.FileExists(gsFamilyPath & "links\" & strPersonIDName & ".jpeg") Then My.Computer.FileSystem.CopyFile(strOldPath & "links\" & strPersonIDName & ".jpeg", gsFamilyPath & "links\" & strPersonIDName & ".jpeg")
 
-                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & strPersonIDName & ".gif") Then My.Computer.FileSystem.CopyFile(strOldPath & "links\" & strPersonIDName & ".gif", gsFamilyPath & "links\" & strPersonIDName & ".gif")
+                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & strPersonIDName & ".gif") AndAlso Not My.Computer.FileSystem.FileExists(gsFamilyPath & "links\" & strPersonIDName & ".gif") Then My.Computer.FileSystem.CopyFile(strOldPath & "links\" & strPersonIDName & ".gif", gsFamilyPath & "links\" & strPersonIDName & ".gif")
 
             Next
 
