@@ -6,7 +6,7 @@ Partial Module Module1
             ' This check runs before our own lock is written, so any lock found belongs to another
             ' user or window.
             If OtherLocksExist() Then
-                If MsgBox("This file is possibly in use by another user, or in use" & vbCrLf & "in another window. If you're confident that you are" & vbCrLf & "the only user you can remove the other locks." & vbCrLf & vbCrLf & "There is no risk if you are the only current user." & vbCrLf & vbCrLf & "Do you want to remove the other locks?", vbCritical + vbYesNo + vbQuestion, MB) = vbYes Then
+                If MsgBox("This file is possibly in use by another user, or in use" & vbCrLf & "in another window. If you're confident that you are" & vbCrLf & "the only user you can remove the other locks." & vbCrLf & vbCrLf & "There is no risk if you are the only current user." & vbCrLf & vbCrLf & "Do you want to remove the other locks?", vbYesNo + vbQuestion, MB) = vbYes Then
                     DestroyAllLocks()
                 End If
             End If
@@ -126,7 +126,7 @@ Partial Module Module1
                 ' Column 16 holds the UUID, matching its position in the saved header.
                 sUUIDValue = gArrPerson(iUUID, ii)
                 For jj = ii + 1 To gArrPerson.GetUpperBound(1)
-                    If gArrPerson(iUUID, jj) = sUUIDValue Then
+                    If sUUIDValue <> "" AndAlso gArrPerson(iUUID, jj) = sUUIDValue Then
                         CheckNotDuplicateUUID = False
                         MsgBox(gArrPerson(4, ii) & " " & gArrPerson(2, ii) & " and " & gArrPerson(4, jj) & " " & gArrPerson(2, jj) & " have the same UUID" & vbCrLf & "This is a serious problem that needs fixing." & vbCrLf & "Two people cannot have the same UUID.", MsgBoxStyle.Exclamation, MB)
                     End If
@@ -230,6 +230,7 @@ Partial Module Module1
                 garrID2Row(Val(gArrPerson(0, iRow))) = iRow
             Next iRow
         Catch ex As Exception
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
