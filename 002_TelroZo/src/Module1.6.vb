@@ -82,6 +82,7 @@ Module Module1
                 Else
                     MsgBox(Err.Description)
                 End If
+                FileClose(1)
             End Try
 
             'save in family tree file format so that front end website can read in using same function as the GUI runs in the tree
@@ -231,6 +232,7 @@ Module Module1
             FileClose(1)
 
         Catch ex As Exception
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -293,6 +295,7 @@ Module Module1
 
             FileClose(1)
         Catch ex As Exception
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -407,6 +410,7 @@ Module Module1
             FileClose(1)
 
         Catch ex As Exception
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -435,6 +439,7 @@ Module Module1
             FileClose(1)
 
         Catch ex As Exception
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
