@@ -46,6 +46,7 @@ Partial Module Module1
             Next
             FileClose(1)
         Catch ex
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -98,6 +99,7 @@ Partial Module Module1
             Next
             FileClose(1)
         Catch ex
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -161,6 +163,7 @@ Partial Module Module1
             Next
             FileClose(1)
         Catch ex
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -212,6 +215,7 @@ Partial Module Module1
             Next
             FileClose(1)
         Catch ex
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -257,6 +261,7 @@ Partial Module Module1
             Next
             FileClose(1)
         Catch ex
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -315,6 +320,7 @@ Partial Module Module1
             Next
             FileClose(1)
         Catch ex
+            FileClose(1)
             If Err.Number = 5 Then
                 DoError5()
             Else
@@ -367,7 +373,7 @@ Partial Module Module1
                 ' A pair found at position p emits Left(p), because iPosition has already been
                 ' decremented. Even a short note is cut at its last pair: "Hello" gives CONC
                 ' "Hell" then CONC "o".
-                sBuffer = sBuffer & vbNewLine & iLevel + 1 & " CONC " & Trim(Left(sResult, iPosition + 1))
+                sBuffer = sBuffer & vbNewLine & iLevel + 1 & " CONC " & If(bSplit, Trim(Left(sResult, iPosition + 1)), Left(sResult, iPosition + 1))
                 sResult = Mid(sResult, iPosition + 2)
                 bSplit = False
             End While
