@@ -47,7 +47,7 @@ Partial Module Module1
                     If gArrPerson(3, iPerson) <> "" Then
                         sw.WriteLine("2 ALIA " & gArrPerson(3, iPerson))
                     End If
-                    sw.WriteLine("1 SEX_ " & gArrPerson(6, iPerson))
+                    sw.WriteLine("1 SEX " & gArrPerson(6, iPerson))
                     If gArrPerson(7, iPerson) <> "" Then
                         sw.WriteLine("1 BIRT")
                         sw.WriteLine("2 DATE " & gArrPerson(7, iPerson))
@@ -68,9 +68,9 @@ Partial Module Module1
                     If sP2 = "" Then sP2 = "x"
                     If sP3 = "" Then sP3 = "x"
                     For P1 = 1 To gArrMarriage.GetUpperBound(1)
-                        ' A family counts as a parent family when either its first spouse matches
-                        ' field 10 or its second spouse matches field 11.
-                        If gArrMarriage(1, P1) = sP2 Or gArrMarriage(2, P1) = sP3 Then sw.WriteLine("1 FAMC @F" & gArrMarriage(0, P1) & "@")
+                        ' A family counts as a parent family when its first spouse matches
+                        ' field 10 and its second spouse matches field 11.
+                        If gArrMarriage(1, P1) = sP2 And gArrMarriage(2, P1) = sP3 Then sw.WriteLine("1 FAMC @F" & gArrMarriage(0, P1) & "@")
                     Next
                     If gArrPerson(13, iPerson) <> "" Then sw.WriteLine(GetNoteForGedcom(gArrPerson(13, iPerson), 1))
                     If gArrPerson(14, iPerson) <> "" Then sw.WriteLine(GetNoteForGedcom(gArrPerson(14, iPerson), 1))
@@ -133,7 +133,7 @@ Partial Module Module1
                     If sH <> "x" Then sw.WriteLine("1 HUSB @I" & gArrMarriage(1, iPerson) & "@")
                     If sWife <> "x" Then sw.WriteLine("1 WIFE @I" & gArrMarriage(2, iPerson) & "@")
                     For P1 = 1 To gArrPerson.GetUpperBound(1)
-                        If gArrPerson(10, P1) = sH Or gArrPerson(11, P1) = sWife Then sw.WriteLine("1 CHIL @I" & gArrPerson(0, P1) & "@")
+                        If gArrPerson(10, P1) = sH And gArrPerson(11, P1) = sWife Then sw.WriteLine("1 CHIL @I" & gArrPerson(0, P1) & "@")
                     Next
                     If gArrMarriage(3, iPerson) <> "" Then
                         sw.WriteLine("1 MARR")
@@ -144,7 +144,7 @@ Partial Module Module1
                             sTemp = ""
                             sTemp = gArrMarriage(5, iPerson)
                             ' Line breaks in the note become CONT lines.
-                            sTemp = Replace(sTemp, vbCrLf, vbCrLf & "2 CONT ")
+                            sTemp = Replace(sTemp, vbCrLf, vbCrLf & "3 CONT ")
 
                             iTemp = 1
                             iTemp = 1
@@ -154,12 +154,12 @@ Partial Module Module1
                             Do Until iTemp <= 0
                                 iTemp = InStrRev(sTemp, " ", 220)
                                 If iTemp > 0 Then
-                                    sw.WriteLine("2 CONC " & Left(sTemp, iTemp))
+                                    sw.WriteLine("3 CONC " & Left(sTemp, iTemp))
                                     sTemp = Mid(sTemp, iTemp)
                                 End If
 
                             Loop
-                            sw.WriteLine("2 CONC " & sTemp)
+                            sw.WriteLine("3 CONC " & sTemp)
 
                         End If
                     End If
