@@ -28,8 +28,8 @@ Partial Module Module1
             stream.WriteLine("0 HEAD")
             stream.WriteLine("1 SOUR XY_family_Tree")
             stream.WriteLine("1 DEST any")
-            ' The month abbreviation comes from the current culture.
-            stream.WriteLine("1 DATE " & Format(Now, "dd MMM yyyy"))
+            ' The month abbreviation comes from the invariant culture, in upper case.
+            stream.WriteLine("1 DATE " & Now.ToString("dd MMM yyyy", System.Globalization.CultureInfo.InvariantCulture).ToUpperInvariant())
             stream.WriteLine("1 FILE " & str & ".ged")
             stream.WriteLine("1 GEDC")
             stream.WriteLine("2 VERS 5.5.1")
