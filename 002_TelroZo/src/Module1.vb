@@ -173,11 +173,11 @@ Partial Module Module1
                             ' below Maximum. With Maximum 100 and 600 counted, row 300 gives 50.
                             Form1.ProgressBar1.Value = (Form1.ProgressBar1.Maximum * Row) / iArrayRows
                             My.Application.DoEvents()
-                            ' Stopping here leaves gArrPerson only partly filled. garrID2Row and
-                            ' all the other arrays keep their earlier contents. The Finally block
-                            ' still hides the bar and clears gbStop.
+                            ' Stopping here keeps only the rows read so far in gArrPerson. The
+                            ' rest of the load still runs, so garrID2Row and the other arrays match
+                            ' it. The Finally block still hides the bar and clears gbStop.
                             If gbStop Then
-                                Exit Sub
+                                Exit Do
                             End If
                         End If
                     Loop
@@ -497,6 +497,8 @@ Partial Module Module1
 						GetInteger = iReturn
 					End If
 				Catch ex As InvalidCastException
+
+				Catch ex As OverflowException
 
 				End Try
 			End If
