@@ -24,6 +24,7 @@ Public Class fAscendants
         ' holds GDI resources until it is disposed.
         If Not MyImage Is Nothing Then
             MyImage.Dispose()
+            PictureBox1.Image = Nothing
         End If
         Dim sPath As String = Replace(gsFamilyPath & "links\", "\", IO.Path.DirectorySeparatorChar)
 
@@ -308,7 +309,7 @@ Public Class fAscendants
             Lab20.Text = getPerson(iRow)
             Lab20.Tag = iRow
             Dim sFocalSex As String
-            sFocalSex = gArrPerson(6, iRow)
+            sFocalSex = getSex(iRow)
             If sFocalSex = "M" Then
                 Lab20.BackColor = Color.LightBlue
             ElseIf sFocalSex = "F" Then
@@ -603,6 +604,9 @@ Public Class fAscendants
             MsgBox(Err.Description)
         End Try
     End Sub
+    Private Sub fAscendants_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        dpi.Dispose()
+    End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         ' Passes the focus row to Form1 and closes this view.
@@ -709,12 +713,12 @@ Public Class fAscendants
 
     Private Sub DataGridViewGrandChildren_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewGrandChildren.CellClick
         Try
-            If DataGridViewGrandChildren.CurrentRow.Cells(1).Value > 0 Then
-                giFocalRow = DataGridViewGrandChildren.CurrentRow.Cells(1).Value
+            If e.RowIndex >= 0 AndAlso DataGridViewGrandChildren.Rows(e.RowIndex).Cells(1).Value > 0 Then
+                giFocalRow = DataGridViewGrandChildren.Rows(e.RowIndex).Cells(1).Value
                 seeAscendants(giFocalRow)
             End If
         Catch ex As Exception
-            ' CurrentRow is Nothing when no row is current. VB raises that as error 91, which is
+            ' A missing object reference raises error 91 in VB, which is
             ' ignored here; other errors are shown.
             If Err.Number = 91 Then 'Using object reference to find cells
             Else
@@ -725,8 +729,8 @@ Public Class fAscendants
     End Sub
     Private Sub DataGridViewChildren_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewChildren.CellClick
         Try
-            If DataGridViewChildren.CurrentRow.Cells(1).Value > 0 Then
-                giFocalRow = DataGridViewChildren.CurrentRow.Cells(1).Value
+            If e.RowIndex >= 0 AndAlso DataGridViewChildren.Rows(e.RowIndex).Cells(1).Value > 0 Then
+                giFocalRow = DataGridViewChildren.Rows(e.RowIndex).Cells(1).Value
                 seeAscendants(giFocalRow)
             End If
         Catch ex As Exception
