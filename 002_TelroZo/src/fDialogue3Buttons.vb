@@ -40,6 +40,7 @@ Public Class fDialogue3Buttons
                     ' Continue
                 Else
                     MsgBox("A valid URL must begin with http or www.", MsgBoxStyle.Information, "XY Family Tree")
+                    gsDialogueReturn = ""
                     Exit Sub
                 End If
                 gsURL = Me.TextBox2.Text
