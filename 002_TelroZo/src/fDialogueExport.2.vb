@@ -317,6 +317,9 @@ Partial Public Class fDialogueExport
             Dim iRow As Integer = 0
             If iID > 0 Then
                 iRow = GetPersonRowFromID(iID)
+                If iRow = 0 Then
+                    Exit Function
+                End If
                 sTEST = sTEST & gArrPerson(4, iRow) & " " & gArrPerson(2, iRow)
                 If Len(gArrPerson(7, iRow)) Then
                     sTEST = sTEST & " b" & GetYear(gArrPerson(7, iRow))
