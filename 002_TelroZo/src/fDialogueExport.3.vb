@@ -184,7 +184,7 @@ Partial Public Class fDialogueExport
             If bStartedBrowser = False Then
                 'could not open the default browsers: 
                 'try the others before finally whinging 
-                System.Diagnostics.Process.Start("firefox", "file:///" & Chr(34) & sPathOut & Chr(34))
+                System.Diagnostics.Process.Start("firefox", Chr(34) & "file:///" & sPathOut & Chr(34))
                 bStartedBrowser = True
             End If
             If bStartedBrowser = True Then Exit Sub
@@ -253,9 +253,9 @@ Partial Public Class fDialogueExport
             Do While Not EOF(1)
                 'read in each line of the file
                 sLine = LineInput(1)
-                ' LineInput drops each line ending and nothing is put back, so the template
-                ' becomes one line and text at the end of one line runs straight into the next.
-                sData = sData & sLine
+                ' LineInput drops each line ending, so one is put back after each line to keep
+                ' the template's lines apart.
+                sData = sData & sLine & vbCrLf
             Loop
             FileClose(1)
 
@@ -344,6 +344,12 @@ Partial Public Class fDialogueExport
             sTitle = Replace(sTitle, ":", " ")
             sTitle = Replace(sTitle, "/", "-")
             sTitle = Replace(sTitle, "\", "-")
+            sTitle = Replace(sTitle, Chr(34), " ")
+            sTitle = Replace(sTitle, "?", " ")
+            sTitle = Replace(sTitle, "*", " ")
+            sTitle = Replace(sTitle, "<", " ")
+            sTitle = Replace(sTitle, ">", " ")
+            sTitle = Replace(sTitle, "|", "-")
 
             'write out the HTML file
             Dim sOut As String = gsFamilyPath & "my_files\" & sTitle & " " & sHTM
@@ -386,7 +392,7 @@ Partial Public Class fDialogueExport
 
                 ' Sharing either parent lists the person. Sharing both takes the full-sibling
                 ' branch, where the focal person's own row gets the siblingme wrapper and marker.
-                If Val(gArrPerson(10, i)) = iFatherOfYou Or Val(gArrPerson(11, i)) = iMotherOfYou Then
+                If (iFatherOfYou <> 0 And Val(gArrPerson(10, i)) = iFatherOfYou) Or (iMotherOfYou <> 0 And Val(gArrPerson(11, i)) = iMotherOfYou) Then
                     'v4.2.4 Do not sub underscore for %20 in RTF
                     If Val(gArrPerson(10, i)) = iFatherOfYou And Val(gArrPerson(11, i)) = iMotherOfYou Then
                         'exclusive birth 
