@@ -79,11 +79,10 @@ Partial Public Class fDialogueExport
             sHTMLpage = ""
 
             sPeopleSingle = ""
-            ' LineInput drops line endings, so the template lines are joined with nothing between
-            ' them and the page is written as one line.
+            ' LineInput drops line endings, so one is put back after each template line.
             While Not EOF(1)
                 sTemplateLine = LineInput(1)
-                sHTMLpage = sHTMLpage & sTemplateLine
+                sHTMLpage = sHTMLpage & sTemplateLine & vbCrLf
             End While
             FileClose(1)
 
@@ -160,6 +159,9 @@ Partial Public Class fDialogueExport
             ' Only the file-name copy of the title is changed; the page keeps the original text.
             ' For example, "Person A/B: C" becomes "Person A-B  C".
             sTitle = Replace(Replace(Replace(sTitle, ":", " "), "/", "-"), "\", "-")
+            For Each cBad As Char In System.IO.Path.GetInvalidFileNameChars()
+                sTitle = sTitle.Replace(cBad, "-"c)
+            Next
 
             'Determine source file name and open it
             sFile = gsFamilyPath & "my_files\" & sTitle & " " & sHTM
@@ -255,7 +257,7 @@ Partial Public Class fDialogueExport
 
             While Not EOF(1)
                 sTemplateLine = LineInput(1)
-                sHTMLpage = sHTMLpage & sTemplateLine
+                sHTMLpage = sHTMLpage & sTemplateLine & vbCrLf
             End While
             FileClose(1)
 
@@ -563,7 +565,7 @@ Partial Public Class fDialogueExport
             Me.TextBoxHeightInches.Text = ConvertUnits(Me.TextBoxHeight.Text, "mmtoinch")
 
         Catch ex As Exception
-            MsgBox("Your default browser is not available." & vbCrLf & "Something is wrong but carry on and see what happens.")
+            MsgBox(ex.Message & vbCrLf & "Something is wrong but carry on and see what happens.")
         End Try
     End Sub
 #End Region

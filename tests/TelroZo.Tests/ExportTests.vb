@@ -77,7 +77,7 @@ Public Class ExportTests
     Public Sub PersonPageShowsParentsSiblingsAndChildren()
         Dim s As String = Export(3, "btnPerson")
         Assert.Contains("<title>Person John Smith b1880</title>", s)
-        Assert.Matches("Parents</span><br><div class='td1'>George Smith.*<div class='td1'>Mary Jones.*</td><td><div class='td1'>John Smith.*Notes of John</td><td>.*Anne Smith.*</td></tr><tr><td colspan=""3"">.*Children.*Peter Smith", s)
+        Assert.Matches("(?s)Parents</span><br><div class='td1'>George Smith.*<div class='td1'>Mary Jones.*</td><td><div class='td1'>John Smith.*Notes of John</td><td>.*Anne Smith.*</td></tr>\s*<tr><td colspan=""3"">.*Children.*Peter Smith", s)
         Assert.DoesNotContain("aaa", s)
     End Sub
 
@@ -85,7 +85,7 @@ Public Class ExportTests
     Public Sub FamilyPageShowsBothSpousesAndTheirChildren()
         Dim s As String = Export(4, "btnFamily")
         Assert.Contains("<title>Family Robert Hall b1878 Anne Smith b1882</title>", s)
-        Assert.Matches("<tr><td>Parents not known</td><td>.*George Smith.*Mary Jones.*</td></tr><tr><td><div class='td1'>Robert Hall.*</td><td><div class='td1'>Anne Smith.*Notes of Anne</td></tr>.*Married: 1908.*Children.*Lucy Hall", s)
+        Assert.Matches("(?s)<tr><td>Parents not known</td><td>.*George Smith.*Mary Jones.*</td></tr>\s*<tr><td><div class='td1'>Robert Hall.*</td><td><div class='td1'>Anne Smith.*Notes of Anne</td></tr>.*Married: 1908.*Children.*Lucy Hall", s)
         Assert.DoesNotContain("aaa", s)
     End Sub
 
