@@ -325,6 +325,7 @@ Partial Public Class fDialogueExport
             modCSV.CreateFamilyList()
             Me.Cursor = Cursors.Arrow
         Catch ex As Exception
+            Me.Cursor = Cursors.Arrow
             MsgBox(Err.Description)
         End Try
     End Sub
