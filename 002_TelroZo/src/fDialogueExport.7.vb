@@ -298,8 +298,11 @@ Partial Public Class fDialogueExport
             sSheet = ""
 
             sTitle = getTitleFromID(l(1, 1))
-            ' The title becomes the file name, so ':', '/' and '\' are replaced before use.
+            ' The title becomes the file name, so ':', '/', '\' and other characters not allowed in file names are replaced before use.
             sTitle = Replace(Replace(Replace(sTitle, ":", " "), "/", "-"), "\", "-")
+            For Each cBad As Char In System.IO.Path.GetInvalidFileNameChars()
+                sTitle = sTitle.Replace(cBad, "-"c)
+            Next
             sSheet = "<!DOCTYPE HTML><html><head><meta charset='UTF-8'><title>" & sTitle & "</title>" & vbCrLf & slSheet & "</head><body>"
 
             sSheet = sSheet & "<noscript><h2>For this to display properly you should enable javascript using your browser options</h2></noscript>"
