@@ -86,6 +86,7 @@ Partial Public Class fDialogueExport
         ' The text is compared as a number against whole millimetre values, so only exact A sizes
         ' match. For example, height 210 with width 297 is A4 landscape, and height 297 with width
         ' 210 is A4 portrait. Any other size leaves the marker hidden.
+        If Not IsNumeric(TextBoxWidth.Text) Then Exit Sub
         Select Case TextBoxHeight.Text
             Case 148
                 If CDbl(TextBoxWidth.Text) = 210 Then
@@ -142,6 +143,12 @@ Partial Public Class fDialogueExport
                     lblPoint.Visible = True
                 ElseIf CDbl(TextBoxWidth.Text) = 594 Then
                     lblPoint.Top = btnA1.Top
+                    lblPoint.Visible = True
+                    chkLandscape.Checked = False
+                End If
+            Case 1189
+                If CDbl(TextBoxWidth.Text) = 841 Then
+                    lblPoint.Top = btnA0.Top
                     lblPoint.Visible = True
                     chkLandscape.Checked = False
                 End If
