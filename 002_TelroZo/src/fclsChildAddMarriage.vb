@@ -30,9 +30,7 @@ Public Class fclsChildAddMarriage
             End If
 
             ' handle if spouse is a new person
-            If TextBoxSpouseID.Text = "" Then
-                ' Execution reaches here only with CheckBox1 checked, because an existing-person
-                ' choice with no ID has already exited.
+            If Me.CheckBox1.Checked = True Then
                 If Len(TextBoxForename.Text) = 0 Or Len(TextBoxSurname.Text) = 0 Then
                     MsgBox("Please show at least one given name and one family name.", MsgBoxStyle.OkOnly, "PELDAREL Family Tree")
                     Exit Sub
