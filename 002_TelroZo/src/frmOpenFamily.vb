@@ -91,7 +91,6 @@ Public Class frmOpenFamily
         Catch ex As Exception
             If Err.Number = 91 Then
                 MsgBox("Nothing selected", MsgBoxStyle.Information, "XY Family Tree")
-                Me.Close()
             Else
                 MsgBox(Err.Description, , Err.Number)
             End If
