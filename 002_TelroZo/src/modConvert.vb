@@ -35,6 +35,7 @@ Module ModConvert
 				Dim sTextForNotes As String
 				Dim sOtherNames As String
 				strPrivateNotes = ""
+				ReDim gArrPerson(18, 0)
 				sTextForNotes = ""
 				sOtherNames = ""
 				Do While Not Parser.EndOfData
@@ -256,7 +257,7 @@ Module ModConvert
 							' Mid from 7 drops the leading "links\", so "links\deed.pdf" gives
 							' "deed.pdf".
 							strSourceTo = Mid(strSourceFrom, 7)
-							If My.Computer.FileSystem.FileExists(strSourceFrom) Then
+							If My.Computer.FileSystem.FileExists(gsFilePath & "links\" & strSourceTo) Then
 								My.Computer.FileSystem.CopyFile(gsFilePath & "links\" & strSourceTo, gsFilePath & "families\" & Ans & "\links\" & strSourceTo)
 								' The path is updated only after the copy succeeds. If CopyFile
 								' throws, for example because the target exists, the record keeps
