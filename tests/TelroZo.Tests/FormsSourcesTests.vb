@@ -17,10 +17,16 @@ Public Class FormsSourcesTests
             Steps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T))))
         End Sub
 
-        ''' <summary>Types the file name into the open-file dialog and presses Open.</summary>
+        ''' <summary>Types the file name into the open-file dialog and presses Open. Mono's dialog makes
+        ''' thumbnails of the pictures it lists on a thread that waits for this one, and pressing Open
+        ''' waits for that thread, so the dialog is first left to finish them.</summary>
         Public Sub ChooseFile(sFile As String)
             Steps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) f.GetType().DeclaringType Is GetType(CommonDialog),
                 Sub(f)
+                    Dim tEnd As Date = Now.AddSeconds(1)
+                    Do While Now < tEnd
+                        Application.DoEvents()
+                    Loop
                     f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = sFile
                     f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
                 End Sub))
