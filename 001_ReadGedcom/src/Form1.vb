@@ -44,10 +44,10 @@ Public Class Form1
                 FileOpen(iFileNum, gsConfigPath & "\filepath.cfg", OpenMode.Input)
                 Do While Not EOF(iFileNum)
                     strCfgLine = LineInput(iFileNum)
-                    ' "filepath=" is 9 characters, so Mid from 10 gives the value, e.g.
-                    ' "filepath=D:\Trees" sets "D:\Trees\". If several lines match, the last one
-                    ' wins. Without the file, the program folder is used.
-                    If InStr(strCfgLine, "filepath=") <> 0 Then gsFilePath = Mid(strCfgLine, 10) & "\"
+                    ' "filepath=" is 9 characters, so the value starts 9 after the key, e.g.
+                    ' "filepath=D:\Trees" or ";filepath=D:\Trees" sets "D:\Trees\". If several lines
+                    ' match, the last one wins. Without the file, the program folder is used.
+                    If InStr(strCfgLine, "filepath=") <> 0 Then gsFilePath = Mid(strCfgLine, InStr(strCfgLine, "filepath=") + 9) & "\"
                 Loop
                 FileClose(iFileNum)
             Else
