@@ -506,13 +506,13 @@ Partial Module Module1
                 ' present.
                 slinkperson = arrRowPerson2(4, t) & " " & arrRowPerson2(2, t) & " id" & arrRowPerson2(0, t)
                 'copy media:
-                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & slinkperson & ".jpg") Then _
+                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & slinkperson & ".jpg") AndAlso Not My.Computer.FileSystem.FileExists(gsFamilyPath & "links\" & slinkperson & ".jpg") Then _
                         My.Computer.FileSystem.CopyFile(strOldPath & "links\" & slinkperson & ".jpg",
                                gsFamilyPath & "links\" & slinkperson & ".jpg")
-                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & slinkperson & ".jpeg") Then _
+                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & slinkperson & ".jpeg") AndAlso Not My.Computer.FileSystem.FileExists(gsFamilyPath & "links\" & slinkperson & ".jpeg") Then _
                         My.Computer.FileSystem.CopyFile(strOldPath & "links\" & slinkperson & ".jpeg",
                                gsFamilyPath & "links\" & slinkperson & ".jpeg")
-                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & slinkperson & ".gif") Then _
+                If My.Computer.FileSystem.FileExists(strOldPath & "links\" & slinkperson & ".gif") AndAlso Not My.Computer.FileSystem.FileExists(gsFamilyPath & "links\" & slinkperson & ".gif") Then _
                         My.Computer.FileSystem.CopyFile(strOldPath & "links\" & slinkperson & ".gif",
                                gsFamilyPath & "links\" & slinkperson & ".gif")
             Next t
