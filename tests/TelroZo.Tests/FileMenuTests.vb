@@ -174,6 +174,7 @@ Public Class FileMenuTests
     <Fact>
     Public Sub ExportGedcomWritesEveryPersonFamilyAssociationAndMediaLink()
         Dim f = TestFamily.Open()
+        gArrPerson(13, 1) = "Born in 1900"
         Using ans As New MsgBoxAnswerer()
             Typing("out")
             f.ToolStripMenuItemExportGedcom.PerformClick()
@@ -184,6 +185,8 @@ Public Class FileMenuTests
         Assert.Equal(4, ged.Count(Function(l) l.EndsWith(" FAM")))
         Assert.Equal({"1 ASSO @I8@", "1 ASSO @I3@"}, ged.Where(Function(l) l.StartsWith("1 ASSO")).ToArray())
         Assert.Contains("3 TITL John at work", ged)
+        Dim iNote As Integer = Array.IndexOf(ged, "1 NOTE")
+        Assert.Equal("Born in 1900", String.Concat(ged.Skip(iNote + 1).TakeWhile(Function(l) l.StartsWith("2 CONC ")).Select(Function(l) l.Substring(7))))
         Assert.Equal("0 TRLR", ged.Last())
     End Sub
 

@@ -210,6 +210,7 @@ Public Class PersonTests
             Dialog(Of fclsChildAddMarriage)(f.btnSpouse,
                 Sub(d)
                     sFocalDOD = d.TextBoxFocalDOD.Text
+                    d.ComboBoxSpouseID.SelectedItem = d.ComboBoxSpouseID.Items.Cast(Of String)().First(Function(s) s.EndsWith("ID=9"))
                     d.CheckBox1.Checked = True
                     d.TextBoxForename.Text = "Joan"
                     d.TextBoxSurname.Text = "Reed"
@@ -340,6 +341,8 @@ Public Class PersonTests
             Assert.Equal(11, ans.Texts.Where(Function(t) t.Contains("You cannot carry on until your changes have been saved or canceled.")).Count())
             Assert.NotNull(Saved("1"))
             Assert.True(f.TextBoxFatherID.ReadOnly)
+            f.DoubleClickPerson(11)
+            Assert.Equal(10, gArrPerson.GetUpperBound(1))
         End Using
     End Sub
 

@@ -264,6 +264,9 @@ Public Class ToolsSourcesAltNamesTests
         Using ans As New MsgBoxAnswerer()
             ShowSources(3)
             TypeInto(Main.TextBoxSourceCaption, "changed")
+            Main.ToolStripCboNames.Items.Add("Other")
+            Main.ToolStripCboNames.SelectedItem = "Other"
+            Assert.Equal(TestFamily.FamilyName, gsFamilyName)
             Main.TabControl1.SelectedTab = Main.TabPage1
             Assert.Same(Main.TabPage3, Main.TabControl1.SelectedTab)
             Assert.Contains("Please save or cancel changes to your source data.", ans.AllText)
