@@ -1,4 +1,4 @@
-' Stand-in for the update server genealogy-updates.example that ModuleWeb (TelroZo/src/Module1.10.vb)
+' Stand-in for the update server genealogy-updates.example that ModuleWeb (TelroZo/src/Module1.WebAndZip.vb)
 ' calls. Listens on 127.0.0.1 only (port from the command line, default 8765; 0 takes a free one and
 ' prints it) and takes requests as sent to a proxy or plainly. Serves, from the current folder:
 ' xyversion5up.php the text of version.txt, xymsg.php the text of message.txt (yyyyMMdd + text),

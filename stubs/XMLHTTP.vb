@@ -1,4 +1,4 @@
-' Stand-in for the COM object Microsoft.XMLHTTP, which CreateObject makes in ModuleWeb (Module1.10.vb).
+' Stand-in for the COM object Microsoft.XMLHTTP, which CreateObject makes in ModuleWeb (Module1.WebAndZip.vb).
 ' Only the members the code calls: a synchronous GET through the framework's WebClient, which
 ' honours http_proxy under Mono. A failed request throws.
 <System.Runtime.InteropServices.ProgId("Microsoft.XMLHTTP")>
