@@ -97,6 +97,7 @@ Partial Public Class Form1
                         sPossibleName = TextBoxForename.Text
                         ' Get the name of interest from the name
                         sPossibleName = WhichPartOfName(sPossibleName)
+                        If sPossibleName = "" Then Exit Sub
 
                         ' Find what group number it is - if any
                         iGroupNumber = WhichGroupHasNameInList(sFile, sPossibleName)
@@ -143,7 +144,6 @@ Partial Public Class Form1
 
                     ElseIf iGroupNumber = 0 And iPossGroupNumber <> 0 Then
                         ' Name to add exists but with no Given
-                        If sPossibleName = "" Then Exit Sub
                         iNewGroupNumber = garrNamesGiven.GetUpperBound(1) + 1
                         ReDim Preserve garrNamesGiven(1, iNewGroupNumber)
                         garrNamesGiven(0, iNewGroupNumber) = CStr(iPossGroupNumber)
@@ -163,7 +163,6 @@ Partial Public Class Form1
 
                     Else
                         ' Neither is known so assign new group number and group
-                        If sPossibleName = "" Then Exit Sub
                         iGroupNumber = GetHighestNameGroupNumber(sFile) + 1
                         ' This Else is reached only when both lookups gave 0. sPossibleName was
                         ' computed above, because the group box read "0" or gave 0.
@@ -208,6 +207,7 @@ Partial Public Class Form1
                         sPossibleName = TextBoxSurname.Text
                         ' Get the name of interest from the name
                         sPossibleName = WhichPartOfName(sPossibleName)
+                        If sPossibleName = "" Then Exit Sub
 
                         ' Find what group number it is - if any
                         iGroupNumber = WhichGroupHasNameInList(sFile, sPossibleName)
@@ -245,7 +245,6 @@ Partial Public Class Form1
 
                     ElseIf iGroupNumber = 0 And iPossGroupNumber <> 0 Then
                         ' Name to add exists but with no Family
-                        If sPossibleName = "" Then Exit Sub
                         iNewGroupNumber = garrNamesFamily.GetUpperBound(1) + 1
                         ReDim Preserve garrNamesFamily(1, iNewGroupNumber)
                         garrNamesFamily(0, iNewGroupNumber) = CStr(iPossGroupNumber)
@@ -262,7 +261,6 @@ Partial Public Class Form1
 
                     Else
                         ' Neither is known so assign new group number and group
-                        If sPossibleName = "" Then Exit Sub
                         iGroupNumber = GetHighestNameGroupNumber(sFile) + 1
                         ' Reached only when both lookups gave 0.
                         iNewGroupNumber = garrNamesFamily.GetUpperBound(1) + 1

@@ -59,11 +59,7 @@ Public Class fclsChildAddMarriage
                     ' catch shows the message and the person stays saved.
                     Call SavePerson()
 
-                    If CheckBox1.Checked = True Then
-                        Call UpdateMarriageFile(CInt(TextBoxNewID.Text))
-                    Else
-                        Call UpdateMarriageFile(GetInteger(TextBoxSpouseID.Text))
-                    End If
+                    Call UpdateMarriageFile(CInt(TextBoxNewID.Text))
 
                 Else
                     MsgBox("Please indicate the sex of this new person.", MsgBoxStyle.OkOnly, "PELDAREL Family Tree")
