@@ -66,7 +66,8 @@ Public Class Form1
     Public Function ValidateName(ByVal strName As String) As Boolean
         Try
             Dim invalidChars() As Char = System.IO.Path.GetInvalidFileNameChars
-            If strName.IndexOfAny(invalidChars) > -1 Then
+            ' An empty name would put the family's files straight into the families folder.
+            If strName = "" Or strName.IndexOfAny(invalidChars) > -1 Then
                 ValidateName = False
             Else
                 ValidateName = True

@@ -217,15 +217,17 @@ Partial Public Class Form1
 
                 TextBoxUUID.Undo()
                 TextBoxUUID.ReadOnly = True
-                btnSave.Enabled = False
-                btnSave.BackColor = SystemColors.Control
-                btnUndo.Enabled = False
-                btnUndo.BackColor = SystemColors.Control
-                ' The rejected identifier is rolled back, so the record counts as unchanged. Both
-                ' flags are cleared so SeeFile and the Start menu are not blocked by an edit that
-                ' no longer exists.
-                gbChanged = False
-                gbSourceChanged = False
+                ' The rejected identifier is rolled back. With no earlier edit the record counts
+                ' as unchanged, so SeeFile and the Start menu are not blocked by an edit that no
+                ' longer exists; earlier edits to other fields stay and can still be saved.
+                If gbChanged = False And gbSourceChanged = False Then
+                    btnSave.Enabled = False
+                    btnSave.BackColor = SystemColors.Control
+                    btnUndo.Enabled = False
+                    btnUndo.BackColor = SystemColors.Control
+                    gbChanged = False
+                    gbSourceChanged = False
+                End If
                 Exit Sub
             End If
             ' Will want to save but will ask to confirm it is "according to GEDCOM standards"

@@ -141,9 +141,10 @@ Partial Module Module1
         Try
             Dim iUUID As Integer = 16
             CheckNotDuplicateUUIDThis = True
-            ' Every row already holding sUUID is reported, not just the first.
+            ' Every other row already holding sUUID is reported, not just the first. The shown
+            ' person's own row is no clash.
             For II = 1 To gArrPerson.GetUpperBound(1)
-                If gArrPerson(iUUID, II) = sUUID Then
+                If gArrPerson(iUUID, II) = sUUID And CStr(II) <> Form1.TextBoxCurrentRow.Text Then
                     CheckNotDuplicateUUIDThis = False
                     MsgBox(gArrPerson(4, II) & " " & gArrPerson(2, II) & " (ID " & gArrPerson(0, II) & ") already has this UUID" & vbCrLf & "Two people cannot have the same UUID.", MsgBoxStyle.Exclamation, MB)
                 End If

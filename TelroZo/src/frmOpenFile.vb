@@ -56,6 +56,8 @@ Public Class frmOpenFile
 
     Private Sub ListBox1_DoubleClick(sender As Object, e As EventArgs) Handles ListBox1.DoubleClick
         Dim sFile As String
+        ' A filter that matched no files leaves nothing selected.
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         If Microsoft.VisualBasic.Left(ListBox1.SelectedItem.ToString, 6) = "links\" Then
             sFile = gsFamilyPath & ListBox1.SelectedItem.ToString
         Else
@@ -137,6 +139,7 @@ Public Class frmOpenFile
     End Sub
 
     Private Sub PictureBox1_DoubleClick(sender As Object, e As EventArgs) Handles PictureBox1.DoubleClick
+        If ListBox1.SelectedItem Is Nothing Then Exit Sub
         EnlargePicture(ListBox1.SelectedItem.ToString)
     End Sub
 

@@ -112,8 +112,8 @@ Public Class ImportTests
     <Fact>
     Public Sub BadOrUsedFamilyNamesAreRefused()
         Directory.CreateDirectory(sData & "families/Used")
-        For Each s In {"a/b", "used"}
-            Using f = NewForm(s), ans As New MsgBoxAnswerer(DialogResult.Yes)
+        For Each s In {"a/b", "used", ""}
+            Using f = NewForm(s), ans As New MsgBoxAnswerer(DialogResult.Yes), drv = Driver(f)
                 f.btnOpenFile.PerformClick()
                 Assert.True(f.Visible)
                 Assert.Equal(2, ans.Texts.Count)

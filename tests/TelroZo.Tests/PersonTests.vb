@@ -151,6 +151,26 @@ Public Class PersonTests
     End Sub
 
     <Fact>
+    Public Sub EditUUIDKeepsEarlierEditsSaveable()
+        Dim f As Form1 = TestFamily.Open()
+        Using ans As New MsgBoxAnswerer()
+            ' Leaving the box checks the person's own UUID, which is no clash.
+            f.TextBoxForename.Text = "Georgina"
+            f.TextBoxUUID.GetType().GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.TextBoxUUID, {EventArgs.Empty})
+            Assert.DoesNotContain("already has this UUID", ans.AllText)
+            Assert.True(f.btnSave.Enabled)
+            ' A refused UUID leaves the earlier edit to be saved.
+            f.btnEditUUID.PerformClick()
+            f.TextBoxUUID.SelectAll()
+            f.TextBoxUUID.Paste(gArrPerson(16, 3))
+            Assert.Equal(gArrPerson(16, 1), f.TextBoxUUID.Text)
+            Assert.True(f.btnSave.Enabled)
+            f.btnSave.PerformClick()
+            Assert.Contains(",""Georgina"",", Saved("1"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AddFatherThenMotherLinksBothAndOffersTheirMarriage()
         Dim f As Form1 = TestFamily.Open()
         Using New MsgBoxAnswerer(DialogResult.OK, DialogResult.OK, DialogResult.Yes)

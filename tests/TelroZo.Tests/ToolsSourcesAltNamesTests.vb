@@ -98,6 +98,11 @@ Public Class ToolsSourcesAltNamesTests
             o.btnSourceFind.PerformClick()
             Raise(o.ListBox1, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal(Replace(gsFamilyPath & "links\letter.sh", "\", "/"), Recorded(sLog))
+            ' A filter that matches nothing leaves the last picture; double-clicks then open nothing.
+            o.TextBoxSourceFind.Text = "nothing like this"
+            o.btnSourceFind.PerformClick()
+            Raise(o.PictureBox1, "OnDoubleClick", EventArgs.Empty)
+            Raise(o.ListBox1, "OnDoubleClick", EventArgs.Empty)
             o.btnUnfilter.PerformClick()
             Assert.Equal(2, o.ListBox1.Items.Count)
         End Using
