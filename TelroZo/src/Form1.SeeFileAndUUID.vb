@@ -217,16 +217,14 @@ Partial Public Class Form1
 
                 TextBoxUUID.Undo()
                 TextBoxUUID.ReadOnly = True
-                ' The rejected identifier is rolled back. With no earlier edit the record counts
-                ' as unchanged, so SeeFile and the Start menu are not blocked by an edit that no
-                ' longer exists; earlier edits to other fields stay and can still be saved.
+                ' The rejected identifier is rolled back. With no earlier edit the record stays
+                ' unchanged and both flags stay clear, so SeeFile and the Start menu are not
+                ' blocked; earlier edits to other fields stay and can still be saved.
                 If gbChanged = False And gbSourceChanged = False Then
                     btnSave.Enabled = False
                     btnSave.BackColor = SystemColors.Control
                     btnUndo.Enabled = False
                     btnUndo.BackColor = SystemColors.Control
-                    gbChanged = False
-                    gbSourceChanged = False
                 End If
                 Exit Sub
             End If
